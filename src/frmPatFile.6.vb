@@ -27,20 +27,20 @@ Partial Public Class frmPatFile
                 frmPatMedical.gridView()
                 frmPatMedical.gridViewDia()
             ElseIf Frm_Enum = FormName.Prescription Then
-                PatientPrescription.WindowState = FormWindowState.Normal
-                PatientPrescription.cmbPatient.Items.Clear()
-                PatientPrescription.cmbSePat.Items.Clear()
-                PatientPrescription.cmbSeDoctor.Items.Clear()
-                LoadComboAdd(PatientPrescription.cmbPatient, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ") order by patient_firstname", "-Select-", "-Add New-", 0)
-                LoadCombo(PatientPrescription.cmbSePat, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ")order by patient_firstname", "-Select-", 0)
-                LoadCombo(PatientPrescription.cmbSeDoctor, "EMPLOYEES", "select empId as code,emp_firstname+' '+emp_lastname as name from EMPLOYEES where emp_designation<>2 and empId in (" & allEmp & ")  order by emp_firstname", "-Select-", 0)
-                PatientPrescription.gridView()
-                PatientPrescription.gridViewDia()
+                frmPatMedical.WindowState = FormWindowState.Normal
+                frmPatMedical.cmbPatient.Items.Clear()
+                frmPatMedical.cmbSePat.Items.Clear()
+                frmPatMedical.cmbSeDoctor.Items.Clear()
+                LoadComboAdd(frmPatMedical.cmbPatient, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ") order by patient_firstname", "-Select-", "-Add New-", 0)
+                LoadCombo(frmPatMedical.cmbSePat, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ")order by patient_firstname", "-Select-", 0)
+                LoadCombo(frmPatMedical.cmbSeDoctor, "EMPLOYEES", "select empId as code,emp_firstname+' '+emp_lastname as name from EMPLOYEES where emp_designation<>2 and empId in (" & allEmp & ")  order by emp_firstname", "-Select-", 0)
+                frmPatMedical.gridView()
+                frmPatMedical.gridViewDia()
 
             ElseIf Frm_Enum = FormName.PatPhoto Then
-                frmnewPatPhoto.WindowState = FormWindowState.Normal
-                frmnewPatPhoto.cmbPatient.Items.Clear()
-                LoadComboAdd(frmnewPatPhoto.cmbPatient, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ")order by patient_firstname", "-Select-", "-Add New-", 0)
+                frmPatPhoto.WindowState = FormWindowState.Normal
+                frmPatPhoto.cmbPatient.Items.Clear()
+                LoadComboAdd(frmPatPhoto.cmbPatient, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_mi+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ")order by patient_firstname", "-Select-", "-Add New-", 0)
                 frmPatPhoto.gridView()
             ElseIf Frm_Enum = FormName.Appointment Then
                 frmApp.WindowState = FormWindowState.Normal

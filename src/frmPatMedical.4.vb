@@ -139,7 +139,7 @@ Partial Public Class frmPatMedical
         ' the edition check.
         If Not MoSch.Access_PatMedical Then
 
-            Select Case MsgBox("This Module is allowed only in a higher version !, Would you like to register your version now?!", MsgBoxStyle.YesNo + Windows.Forms.MsgBoxStyle.Information, Clinic)
+            Select Case MsgBox("This Module is allowed only in a higher version !, Would you like to register your version now?!", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Clinic)
                 Case MsgBoxResult.Yes
 
                     Try
@@ -344,7 +344,7 @@ Partial Public Class frmPatMedical
 
         If Not MoSch.Access_PatMedical Then
 
-            Select Case MsgBox("This Module is allowed only in a higher version !, Would you like to register your version now?!", MsgBoxStyle.YesNo + Windows.Forms.MsgBoxStyle.Information, Clinic)
+            Select Case MsgBox("This Module is allowed only in a higher version !, Would you like to register your version now?!", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Clinic)
                 Case MsgBoxResult.Yes
 
                     Try

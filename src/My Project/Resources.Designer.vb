@@ -1,0 +1,44 @@
+Namespace My.Resources
+
+    ''' <summary>
+    ''' The program's images (My Project\Resources.resx).
+    ''' </summary>
+    <Global.Microsoft.VisualBasic.HideModuleName()> _
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then
+                    resourceMan = New Global.System.Resources.ResourceManager("PelraRio.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property addnew() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("addnew"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property close() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("close"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property delete1() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("delete1"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property imBrush() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("imBrush"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
