@@ -9,8 +9,7 @@
 CREATE TABLE setup (
   setup_id INT PRIMARY KEY,
   setup_patient_file_no INT,
-  setup_patient_file_prefix VARCHAR(255),
-  setup_clinic_name VARCHAR(255)
+  setup_patient_file_prefix VARCHAR(255)
 );
 
 -- Providers and staff. Doctor lists leave out emp_designation 2. emp_dayoff holds day codes
@@ -159,8 +158,8 @@ CREATE TABLE Products (Product_Id INT PRIMARY KEY, Item_Name VARCHAR(255));
 CREATE TABLE dispense (Patient_Id INT);
 
 -- Seed rows
-INSERT INTO setup (setup_id, setup_patient_file_no, setup_patient_file_prefix, setup_clinic_name)
-  VALUES (1, 2, '', 'Clinic');
+INSERT INTO setup (setup_id, setup_patient_file_no, setup_patient_file_prefix)
+  VALUES (1, 2, '');
 INSERT INTO EMPLOYEES (empId, emp_firstname, emp_lastname, emp_designation, emp_dayoff,
     emp_starttime, emp_closetime, emp_appointment, emp_Break_from, emp_Break_to)
   VALUES (1, 'Clinic', 'Doctor', 1, '', '09:00:00', '17:00:00', 3, '13:00:00', '14:00:00');

@@ -1,0 +1,23 @@
+Public Class StartTests
+
+    ' J1: the start connects, reads the setup row and the employee lists, and Main is the MDI window.
+    <Fact>
+    Public Sub StartConnectsAndOpensMain()
+        Ui.Run(Sub()
+                   Exec("update setup set setup_patient_file_no=1, setup_patient_file_prefix='P'")
+                   MainModule.ConnectClinic()
+                   Assert.Equal(MainModule.FileNoType.FileNoManual, MainModule.Gd_Patient_File_No)
+                   Assert.Equal("P", MainModule.Gs_Patient_File_Prefix)
+                   Assert.Equal(CStr(Scalar("select min(empId) from EMPLOYEES")), Doctors_Ava.allEmp.Split(","c)(0))
+                   Assert.True(MainModule.Dr.IsClosed)
+                   Forms.Main.Show()
+                   Assert.True(Forms.Main.IsMdiContainer)
+                   Forms.Main.mnuPatFile.PerformClick()
+                   Assert.Same(Forms.Main, Forms.frmPatFile.MdiParent)
+                   Forms.frmPatFile.Close()
+                   Exec("update setup set setup_patient_file_no=2, setup_patient_file_prefix=''")
+                   MainModule.ConnectClinic()
+               End Sub)
+    End Sub
+
+End Class

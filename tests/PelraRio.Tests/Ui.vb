@@ -1,0 +1,94 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test code on one WinForms thread over the clinic database the program connects to, and
+''' answers the message boxes the program opens (recording their texts).
+''' </summary>
+Public Module Ui
+    Private host As Form
+    ' The texts of the message boxes answered during the last Run.
+    Public Boxes As New List(Of String)
+    ' The answers to give, in order; a box beyond them is answered No.
+    Public Answers As New Queue(Of DialogResult)
+
+    Public Sub Run(ByVal action As Action)
+        If host Is Nothing Then Start()
+        Dim failure As Exception = Nothing
+        Boxes.Clear()
+        host.Invoke(Sub()
+                        Dim answerer As New Timer With {.Interval = 100}
+                        AddHandler answerer.Tick, AddressOf AnswerBox
+                        answerer.Start()
+                        Try
+                            action()
+                        Catch ex As Exception
+                            failure = ex
+                        Finally
+                            answerer.Stop()
+                            Answers.Clear()
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Start()
+        Dim ready As New ManualResetEvent(False)
+        Dim thread As New Thread(Sub()
+                                     host = New Form
+                                     Dim handle = host.Handle
+                                     MainModule.ConnectClinic()
+                                     ready.Set()
+                                     Application.Run()
+                                 End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.IsBackground = True
+        thread.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private Sub AnswerBox(ByVal sender As Object, ByVal e As EventArgs)
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList
+            If box.GetType.Name = "MessageBoxForm" Then
+                Dim text = box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Boxes.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
+                box.DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.No)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs SQL on the clinic database, values as parameters.
+    ''' </summary>
+    Public Function Exec(ByVal query As String, ParamArray values() As Object) As Integer
+        MainModule.State()
+        MainModule.cmd.Parameters.Clear()
+        For Each v In values
+            MainModule.cmd.Parameters.AddWithValue("@v", v)
+        Next
+        MainModule.cmd.CommandText = query
+        Exec = MainModule.cmd.ExecuteNonQuery
+        MainModule.cmd.Parameters.Clear()
+    End Function
+
+    Public Function Scalar(ByVal query As String, ParamArray values() As Object) As Object
+        MainModule.State()
+        MainModule.cmd.Parameters.Clear()
+        For Each v In values
+            MainModule.cmd.Parameters.AddWithValue("@v", v)
+        Next
+        MainModule.cmd.CommandText = query
+        Scalar = MainModule.cmd.ExecuteScalar
+        MainModule.cmd.Parameters.Clear()
+    End Function
+
+    ''' <summary>
+    ''' Empties the tables a test uses, ids starting again from 1.
+    ''' </summary>
+    Public Sub Reset(ParamArray tables() As String)
+        For Each t In tables
+            Exec("truncate table " & t)
+        Next
+    End Sub
+End Module
