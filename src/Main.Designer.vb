@@ -17,6 +17,7 @@ Partial Class Main
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
+        Me.mnuAppList = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAppointment = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPatFile = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPatMedical = New System.Windows.Forms.ToolStripMenuItem
@@ -27,10 +28,15 @@ Partial Class Main
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAppointment, Me.mnuPatFile, Me.mnuPatMedical, Me.mnuFollowup, Me.mnuPackage})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAppList, Me.mnuAppointment, Me.mnuPatFile, Me.mnuPatMedical, Me.mnuFollowup, Me.mnuPackage})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1000, 24)
+        '
+        'mnuAppList
+        '
+        Me.mnuAppList.Name = "mnuAppList"
+        Me.mnuAppList.Text = "Appointments"
         '
         'mnuAppointment
         '
@@ -73,6 +79,7 @@ Partial Class Main
 
     End Sub
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuAppList As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAppointment As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPatFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPatMedical As System.Windows.Forms.ToolStripMenuItem

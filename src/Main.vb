@@ -9,6 +9,10 @@ Public Class Main
         frm.Activate()
     End Sub
 
+    Private Sub mnuAppList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAppList.Click
+        OpenForm(frmApp)
+    End Sub
+
     Private Sub mnuAppointment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAppointment.Click
         OpenForm(FrmAPP_Info)
     End Sub
