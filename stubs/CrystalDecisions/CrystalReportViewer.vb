@@ -18,6 +18,7 @@ Namespace CrystalDecisions.Windows.Forms
             mBox.Multiline = True
             mBox.ReadOnly = True
             mBox.WordWrap = False
+            mBox.TabStop = False
             mBox.ScrollBars = System.Windows.Forms.ScrollBars.Both
             mBox.Dock = System.Windows.Forms.DockStyle.Fill
             Controls.Add(mBox)
