@@ -1,0 +1,23 @@
+''' <summary>
+''' Typed wrapper for the Crptinvoices_status.rpt report layout.
+''' </summary>
+Public Class Crptinvoices_status
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    ''' <summary>
+    ''' The setter ignores its value, so the engine always loads this layout name.
+    ''' </summary>
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "Crptinvoices_status.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' do nothing
+        End Set
+    End Property
+
+End Class
