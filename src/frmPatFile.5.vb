@@ -24,51 +24,51 @@ Partial Public Class frmPatFile
             If Gs_SelectionFormula = "" Then Gs_SelectionFormula = "{PatientRelation.RelID}=" & NameS Else Gs_SelectionFormula = Gs_SelectionFormula & " and {PatientRelation.RelID}=" & NameS
             ' On this path, groupType values above 4 open no report.
             If groupType = 0 Then 'StateName
-                Gd_Report = ReportsType.PatFileStateName
+                Gd_Report = ReportsType.customer
                 frmReport.Show()
             ElseIf groupType = 1 Then 'Sponosors
                 ' The doctor-grouped report runs with no selection formula, so the RelID filter
                 ' set just above is dropped.
                 Gs_SelectionFormula = ""
-                Gd_Report = ReportsType.Patient_Doctor
+                Gd_Report = ReportsType.PATIENTS_LIST_DOCTOR
                 frmReport.Show()
             ElseIf groupType = 3 Then  'Referral By 
-                Gd_Report = ReportsType.Patients_Referral
+                Gd_Report = ReportsType.PATIENTS_LIST_referral
                 frmReport.Show()
             ElseIf groupType = 4 Then 'Nationality
-                Gd_Report = ReportsType.Country
+                Gd_Report = ReportsType.PATIENTS_LIST_COUNTRY
                 frmReport.Show()
             ElseIf groupType = 2 Then 'city
-                Gd_Report = ReportsType.Patient_City
+                Gd_Report = ReportsType.PATIENTS_LIST_City
                 frmReport.Show()
             End If
         Else
             If groupType = 0 Then
-                Gd_Report = ReportsType.PatientFile
+                Gd_Report = ReportsType.PATIENTFILE_BRIEF
                 frmReport.Show()
             ElseIf groupType = 1 Then
-                Gd_Report = ReportsType.Patient_DoctorView
+                Gd_Report = ReportsType.PATIENTS_LIST_DOCTOR_View
                 frmReport.Show()
             ElseIf groupType = 2 Then
-                Gd_Report = ReportsType.Patient_InsuranceView
+                Gd_Report = ReportsType.PATIENTS_LIST_INSURANCE_view
                 frmReport.Show()
             ElseIf groupType = 3 Then
-                Gd_Report = ReportsType.Patient_NationalityView
+                Gd_Report = ReportsType.PATIENTS_LIST_NATIONALITY_View
                 frmReport.Show()
             ElseIf groupType = 4 Then
-                Gd_Report = ReportsType.Patient_DiseaseView
+                Gd_Report = ReportsType.PATIENTS_LIST_DISEASE_view
                 frmReport.Show()
             ElseIf groupType = 5 Then
-                Gd_Report = ReportsType.Patient_Referral_view
+                Gd_Report = ReportsType.PATIENTS_LIST_referral_View
                 frmReport.Show()
             ElseIf groupType = 6 Then
-                Gd_Report = ReportsType.Patient_Group_view
+                Gd_Report = ReportsType.PATIENTS_LIST_group_view
                 frmReport.Show()
             ElseIf groupType = 7 Then
-                Gd_Report = ReportsType.Genitic_view
+                Gd_Report = ReportsType.PATIENTS_LIST_GENETIC_VIEW
                 frmReport.Show()
             ElseIf groupType = 8 Then
-                Gd_Report = ReportsType.Country_view
+                Gd_Report = ReportsType.PATIENTS_LIST_COUNTRY_VIEW
                 frmReport.Show()
             End If
         End If

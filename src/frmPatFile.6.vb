@@ -278,9 +278,9 @@ Partial Public Class frmPatFile
             Err.SetError(Cmbgraph, "Select Patient Graph")
         Else
             If Cmbgraph.SelectedIndex = 1 Then
-                Gd_Report = ReportsType.Grpat_City
+                Gd_Report = ReportsType.PAT_City
             ElseIf Cmbgraph.SelectedIndex = 2 Then
-                Gd_Report = ReportsType.GRSex
+                Gd_Report = ReportsType.SEX
             End If
 
             ' Crystal record selection formula. Both dates are inclusive and are written as text

@@ -125,7 +125,7 @@ Partial Public Class frmPatMedical
 
                 ' After showing the report, the filters, flags and SelectQ are reset, so the next
                 ' print starts from the unfiltered query.
-                Gd_Report = ReportsType.DocPresDiffPatnt
+                Gd_Report = ReportsType.PresPatntDoc
                 frmReport.Show()
                 cmbSePat.Enabled = True
                 cmbSePat.SelectedIndex = 0
@@ -191,7 +191,7 @@ Partial Public Class frmPatMedical
 
         End If
         If Gs_SelectionFormula <> "" Then
-            Gd_Report = ReportsType.DoctorPatientMedReportttt
+            Gd_Report = ReportsType.patientMedRptAllPatnt
 
             frmReport.Show()
             cmbSeDoctor.SelectedIndex = 0
@@ -221,7 +221,7 @@ Partial Public Class frmPatMedical
         Gs_SelectionFormula = ""
         Gs_SelectionFormula = "{rx.rx_patient} = " & patientId
 
-        Gd_Report = ReportsType.GRWeight
+        Gd_Report = ReportsType.WEIGHT
 
         frmReport.Show()
 
@@ -538,7 +538,7 @@ Partial Public Class frmPatMedical
 
         End If
         If Gs_SelectionFormula <> "" Then
-            Gd_Report = ReportsType.DoctorPatientMedReportttt
+            Gd_Report = ReportsType.patientMedRptAllPatnt
             frmReport.Show()
             cmbSeDoctor.SelectedIndex = 0
 
