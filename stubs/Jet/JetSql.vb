@@ -144,7 +144,7 @@ Friend Module JetSql
             Case "CURRENCY" : Return "DECIMAL(19,4)"
             Case "TEXT" : Return If(nxt = "(", "VARCHAR", "VARCHAR(255)")
             Case "MEMO" : Return "TEXT"
-            Case "YESNO" : Return "TINYINT"
+            Case "YESNO" : Return "TINYINT(1)"
         End Select
         Return u
     End Function
