@@ -9,7 +9,8 @@ Friend Module JetSql
 
     ''' <summary>
     ''' Translates one Access SQL statement to MariaDB. Quoted literals are kept, except that their
-    ''' backslashes are doubled.
+    ''' backslashes are doubled. The ? and @name markers become MarkerName(1), MarkerName(2), ...
+    ''' in the order they stand.
     ''' </summary>
     Friend Function Translate(sql As String) As String
         Dim t = Tokens(sql)
