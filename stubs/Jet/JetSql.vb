@@ -9,7 +9,8 @@ Friend Module JetSql
 
     ''' <summary>
     ''' Translates one Access SQL statement to MariaDB. Quoted literals are kept, except that their
-    ''' backslashes are doubled.
+    ''' backslashes are doubled. The ? and @name markers become MarkerName(1), MarkerName(2), ...
+    ''' in the order they stand.
     ''' </summary>
     Friend Function Translate(sql As String) As String
         Dim t = Tokens(sql)
@@ -144,7 +145,7 @@ Friend Module JetSql
             Case "CURRENCY" : Return "DECIMAL(19,4)"
             Case "TEXT" : Return If(nxt = "(", "VARCHAR", "VARCHAR(255)")
             Case "MEMO" : Return "TEXT"
-            Case "YESNO" : Return "TINYINT"
+            Case "YESNO" : Return "TINYINT(1)"
         End Select
         Return u
     End Function
