@@ -85,7 +85,7 @@ Module MainModule
     ''' </summary>
     Public Sub ConnectClinic()
         Dim conf As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        For Each line As String In IO.File.ReadAllLines(AppDomain.CurrentDomain.BaseDirectory & "clinic.config")
+        For Each line As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "clinic.config"))
             If line.Contains("=") Then conf(Trim(line.Substring(0, line.IndexOf("=")))) = Trim(line.Substring(line.IndexOf("=") + 1))
         Next
         DataPath = conf("database")

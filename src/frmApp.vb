@@ -22,7 +22,7 @@ Public Class frmApp
             cmd.Parameters.AddWithValue("@patient", GetItemData(CmbSePatient, -1))
         End If
         cmd.CommandText = "SELECT appointments.appId, PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname AS Customer, EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS Provider, " & _
-            "appointments.app_date_modified AS [Day], appointments.app_time_from AS [From], appointments.app_time_to AS [To], App_Status.Status " & _
+            "appointments.app_date_modified AS AppDay, appointments.app_time_from AS TimeFrom, appointments.app_time_to AS TimeTo, App_Status.Status " & _
             "FROM ((appointments INNER JOIN PATIENT_DETAILS ON PATIENT_DETAILS.patientId = appointments.app_patientId) INNER JOIN EMPLOYEES ON EMPLOYEES.empId = appointments.app_doctor) " & _
             "LEFT JOIN App_Status ON App_Status.StatusId = appointments.app_status WHERE appointments.app_doctor in (" & allEmp & ")" & filter & " ORDER BY appointments.app_date_modified, appointments.app_time_from"
         If ds.Tables.Contains("AppList") Then ds.Tables.Remove("AppList")

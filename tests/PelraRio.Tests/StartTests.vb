@@ -1,6 +1,7 @@
 Public Class StartTests
 
-    ' J1: the start connects, reads the setup row and the employee lists, and Main is the MDI window.
+    ' J1: the start connects, reads the setup row and the employee lists, and Main is the MDI
+    ' window whose menu opens the forms inside it.
     <Fact>
     Public Sub StartConnectsAndOpensMain()
         Ui.Run(Sub()
@@ -12,9 +13,10 @@ Public Class StartTests
                    Assert.True(MainModule.Dr.IsClosed)
                    Forms.Main.Show()
                    Assert.True(Forms.Main.IsMdiContainer)
-                   Forms.Main.mnuPatFile.PerformClick()
-                   Assert.Same(Forms.Main, Forms.frmPatFile.MdiParent)
-                   Forms.frmPatFile.Close()
+                   ClickMenu(Forms.Main.mnuAppList)
+                   Assert.Same(Forms.Main, Forms.frmApp.MdiParent)
+                   Assert.True(Forms.frmApp.Visible)
+                   Forms.frmApp.Close()
                    Exec("update setup set setup_patient_file_no=2, setup_patient_file_prefix=''")
                    MainModule.ConnectClinic()
                End Sub)

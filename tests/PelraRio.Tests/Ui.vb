@@ -1,4 +1,3 @@
-Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -18,7 +17,7 @@ Public Module Ui
         Dim failure As Exception = Nothing
         Boxes.Clear()
         host.Invoke(Sub()
-                        Dim answerer As New Timer With {.Interval = 100}
+                        Dim answerer As New System.Windows.Forms.Timer With {.Interval = 100}
                         AddHandler answerer.Tick, AddressOf AnswerBox
                         answerer.Start()
                         Try
@@ -34,28 +33,36 @@ Public Module Ui
     End Sub
 
     Private Sub Start()
-        Dim ready As New ManualResetEvent(False)
-        Dim thread As New Thread(Sub()
+        Dim ready As New System.Threading.ManualResetEvent(False)
+        Dim uiThread As New System.Threading.Thread(Sub()
+                                     System.Windows.Forms.Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
                                      host = New Form
                                      Dim handle = host.Handle
                                      MainModule.ConnectClinic()
                                      ready.Set()
-                                     Application.Run()
+                                     System.Windows.Forms.Application.Run()
                                  End Sub)
-        thread.SetApartmentState(ApartmentState.STA)
-        thread.IsBackground = True
-        thread.Start()
+        uiThread.SetApartmentState(System.Threading.ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
         ready.WaitOne()
     End Sub
 
     Private Sub AnswerBox(ByVal sender As Object, ByVal e As EventArgs)
-        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList
+        For Each box As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList
             If box.GetType.Name = "MessageBoxForm" Then
                 Dim text = box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Boxes.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
                 box.DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.No)
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu item as the user does (Mono's PerformClick skips a menu item's Click).
+    ''' </summary>
+    Public Sub ClickMenu(ByVal item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(item, {EventArgs.Empty})
     End Sub
 
     ''' <summary>
