@@ -319,6 +319,7 @@ Partial Class frmfollowupcall
     '
     'gridfollowup
     '
+    Me.gridfollowup.AllowUserToAddRows = False
     Me.gridfollowup.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
     Me.gridfollowup.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
     Me.gridfollowup.Location = New System.Drawing.Point(7, 12)
