@@ -130,7 +130,7 @@ Public Class frmfollowupcall
     If Dtdate.Value < Date.Today Then
       MsgBox("Cannot enter date befor today", MsgBoxStyle.Information, msgTitle)
       Exit Sub
-    ElseIf Dtdate.Value = Date.Today Then
+    ElseIf Dtdate.Value.Date = Date.Today Then
       If dttime.Value < Date.Now Then
         MsgBox("Cannot enter time befor now", MsgBoxStyle.Information, msgTitle)
         Return
