@@ -59,6 +59,7 @@ Public Class FollowupPackageTests
                            .cmbpatient.SelectedIndex = 1
                            Assert.Equal(1, .gridfollowup.Rows.Count)
                            Assert.Equal("Ann Lee", .gridfollowup.Rows(0).Cells(1).Value)
+                           Assert.Equal("15:30", .gridfollowup.Rows(0).Cells(4).FormattedValue)
                            .cmbpatient.SelectedIndex = 0
                            .cmbdoctor.SelectedIndex = 2
                            Assert.Equal(1, .gridfollowup.Rows.Count)
