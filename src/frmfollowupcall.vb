@@ -60,7 +60,7 @@ Public Class frmfollowupcall
       .Columns(3).HeaderCell.Value = "Date"
       .Columns(3).DefaultCellStyle.Format = DateFormate
       .Columns(4).HeaderCell.Value = "Follow Up Time"
-      .Columns(4).CellTemplate.Style.Format = "t"
+      .Columns(4).DefaultCellStyle.Format = "t"
       .Columns(5).HeaderCell.Value = "Mobile"
       .Columns(6).HeaderCell.Value = "Phone"
       .Columns(7).HeaderCell.Value = "Notes"
@@ -130,7 +130,7 @@ Public Class frmfollowupcall
     If Dtdate.Value < Date.Today Then
       MsgBox("Cannot enter date befor today", MsgBoxStyle.Information, msgTitle)
       Exit Sub
-    ElseIf Dtdate.Value = Date.Today Then
+    ElseIf Dtdate.Value.Date = Date.Today Then
       If dttime.Value < Date.Now Then
         MsgBox("Cannot enter time befor now", MsgBoxStyle.Information, msgTitle)
         Return
