@@ -133,6 +133,7 @@ Partial Public Class frmPatMedical
     ''' </summary>
     Public Sub gridView()
         wCond = ""
+        searchtxt = ""
         ' A typed patient-name search takes priority over the patient combo; both filter on the
         ' same patientId.
         If txtsearchname.Text <> "" Then

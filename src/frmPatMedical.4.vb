@@ -441,7 +441,7 @@ Partial Public Class frmPatMedical
             cmbDoctor.Enabled = True
             ' After an update the form returns to new-entry state: Save is on, the combos are
             ' blank and the date is today.
-            dtpDate.Text = Today.ToShortDateString
+            dtpDate.Value = Today
             CL_DateFormat(dtpDate)
             ApplyFormat(dtpDate)
             dtpDate.Enabled = True

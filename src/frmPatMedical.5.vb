@@ -232,8 +232,9 @@ Partial Public Class frmPatMedical
 #Region "cmdSearch_Click"
     Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
 
-        ' When a vital is chosen, a comparison operator is also required before searching.
-        If Cmbvitals.SelectedIndex <> 0 Then
+        ' When a vital is chosen, a comparison operator is also required before searching; the
+        ' blood class (4) takes none.
+        If Cmbvitals.SelectedIndex <> 0 And Cmbvitals.SelectedIndex <> 4 Then
             If cmblogical.SelectedIndex = 0 Then
                 Err.SetError(cmblogical, "Cannot leave this Field blank")
                 Exit Sub
