@@ -71,8 +71,8 @@ Public Module Ui
     Public Function Exec(ByVal query As String, ParamArray values() As Object) As Integer
         MainModule.State()
         MainModule.cmd.Parameters.Clear()
-        For Each v In values
-            MainModule.cmd.Parameters.AddWithValue("@v", v)
+        For i As Integer = 0 To values.Length - 1
+            MainModule.cmd.Parameters.AddWithValue("@v" & i, values(i))
         Next
         MainModule.cmd.CommandText = query
         Exec = MainModule.cmd.ExecuteNonQuery
@@ -82,8 +82,8 @@ Public Module Ui
     Public Function Scalar(ByVal query As String, ParamArray values() As Object) As Object
         MainModule.State()
         MainModule.cmd.Parameters.Clear()
-        For Each v In values
-            MainModule.cmd.Parameters.AddWithValue("@v", v)
+        For i As Integer = 0 To values.Length - 1
+            MainModule.cmd.Parameters.AddWithValue("@v" & i, values(i))
         Next
         MainModule.cmd.CommandText = query
         Scalar = MainModule.cmd.ExecuteScalar
