@@ -170,7 +170,7 @@ Module MainModule
     Public Function GetItemData(ByVal list As Object, Optional ByVal index As Integer = -1) As Integer
         If index = -1 Then index = list.SelectedIndex
         If index < 0 OrElse index >= list.Items.Count Then Return 0
-        Dim item As ItemData = TryCast(list.Items(index), ItemData)
+        Dim item As ItemData = TryCast(list.Items.Item(index), ItemData)
         If item Is Nothing Then Return 0
         Return item.Code
     End Function

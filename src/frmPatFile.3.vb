@@ -326,7 +326,11 @@ Partial Public Class frmPatFile
         ' The table is named PATIENT_DETAILS in ds, and the grid binds to it by that name on the
         ' next line.
         ad.Fill(ds, "PATIENT_DETAILS")
+        ' Mono sizes every column as each one is bound and then fails on the new-record row, so
+        ' the columns are sized only once they are all bound.
+        gridPatient.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         gridPatient.DataSource = ds.Tables("PATIENT_DETAILS")
+        gridPatient.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         ' Grid columns are addressed by position, so they follow the SELECT list order exactly.
         ' Adding, removing or moving a selected column shifts every index after it. The visible
         ' ones are 1 file number, 2 name, 5 mobile, 16 birth date, 20 city, 24 email, 35 doctor

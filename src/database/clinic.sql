@@ -32,7 +32,8 @@ CREATE TABLE EMPLOYEES (
 CREATE TABLE TITLES (TitleId INT PRIMARY KEY, Title VARCHAR(255));
 CREATE TABLE SEX (SexId INT PRIMARY KEY, Sex VARCHAR(255));
 CREATE TABLE PATIENT_NATIONALITY (locationId INT PRIMARY KEY, location VARCHAR(255));
-CREATE TABLE Country (countryId INT PRIMARY KEY, locationId INT, Location VARCHAR(255));
+-- Country: the nationalities under the names the customer grid joins (countryId is locationId).
+CREATE VIEW Country AS SELECT locationId AS countryId, locationId, location AS Location FROM PATIENT_NATIONALITY;
 CREATE TABLE Patient_Insurances (InsId INT PRIMARY KEY, Ins_name VARCHAR(255));
 CREATE TABLE Referral (refId INT PRIMARY KEY, ref_name VARCHAR(255));
 CREATE TABLE groubs (groub_id INT PRIMARY KEY, groub_name VARCHAR(255));
