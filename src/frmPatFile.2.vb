@@ -14,7 +14,8 @@ Partial Public Class frmPatFile
     ''' </summary>
     Private ClearI As Byte
     '------------- End
-    Private patpath As String
+    ' The program folder, ending in a backslash.
+    Private patpath As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
     Private Path As String
 
     Friend WithEvents txtZip As System.Windows.Forms.TextBox
@@ -37,6 +38,10 @@ Partial Public Class frmPatFile
         Flag = TextValidation(Me)
         If Flag = False Then Exit Sub
         Dim Disease As String = ""
+        ' The codes of the checked diseases, each followed by a comma; "Select All" adds a leading 0.
+        For intC As Integer = 0 To clbDisease.Items.Count - 1
+            If clbDisease.GetItemChecked(intC) Then Disease = Disease & GetItemData(clbDisease, intC) & ","
+        Next
         Try
             'Start Patient Code Checking 
             If cmbTitle.SelectedIndex = 0 Then
@@ -177,9 +182,8 @@ Partial Public Class frmPatFile
             cmd.Parameters.AddWithValue("@reference", CStr(GetItemData(Me.cmbReferral)))
             cmd.Parameters.AddWithValue("@group", CStr(GetItemData(Me.cmbGroup)))
             cmd.Parameters.AddWithValue("@medication", Trim(txtMedication.Text))
-            ' Cuts the last character off Disease before saving. Disease is set to an empty string
-            ' above and never changed, so keep any change here in step with the matching line in
-            ' the Catch block.
+            ' Cuts the trailing comma off Disease before saving. With no disease checked this
+            ' fails and the Catch block saves the empty Disease, so keep the two in step.
             cmd.Parameters.AddWithValue("@disease", Mid(Disease, 1, Disease.Length - 1))
             cmd.Parameters.AddWithValue("@genitic", CStr(GetItemData(Me.cmbGenitic)))
             cmd.Parameters.AddWithValue("@image", ImagePath)
@@ -259,6 +263,80 @@ Partial Public Class frmPatFile
         ' grid twice. An Exit Sub inside the Try skips them, so a failed check leaves the user's
         ' input on the form.
         ClearME()
+        gridView()
+    End Sub
+
+    ''' <summary>
+    ''' Saves a new customer: the checks, photo copy and fields of cmdEdit_Click, as an insert.
+    ''' Trial copies stop once patient_details holds 10 or more rows, as in FrmAPP_Info's
+    ''' Button4_Click, whether or not the user chooses to register.
+    ''' </summary>
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        State()
+        cmd.CommandText = "Select Count(patientId) from patient_details"
+        If ISTrial = True AndAlso cmd.ExecuteScalar >= 10 Then
+            If MsgBox("Only 10 Records  allowed in the trial version!, Would you like to register your version now?!", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Clinic) = vbYes Then
+                Try
+                    Process.Start("http://www.vendor.example/MitaTo/BodyCare_gate.asp")
+                Catch ex As Exception
+                    MsgBox("Error in internet connection!", MsgBoxStyle.Critical, Clinic)
+                End Try
+            End If
+            Exit Sub
+        End If
+        If TextValidation(Me) = False Then Exit Sub
+        Err.Clear()
+        If cmbTitle.SelectedIndex = 0 Then Err.SetError(Me.cmbTitle, "Cannot leave this Field blank") : Exit Sub
+        If txtFirstname.Text = "" Then Err.SetError(Me.txtFirstname, "Cannot leave this Field blank") : Exit Sub
+        If txtLastName.Text = "" Then Err.SetError(Me.txtLastName, "Cannot leave this Field blank") : Exit Sub
+        If cmbCountry.SelectedIndex = 0 Then Err.SetError(Me.cmbCountry, "Cannot leave this Field blank") : Exit Sub
+        If Trim(txtEmail.Text) <> "" AndAlso Not ChkValidEmail(Trim(txtEmail.Text)) Then
+            Err.SetError(Me.txtEmail, "Enter valed Email Address")
+            txtEmail.Focus()
+            txtEmail.SelectAll()
+            Exit Sub
+        End If
+        If txtFile.Text = "" Then txtFile.Text = Gfn_GenerateFileNo("patient_details", "patient_regno", Gd_Patient_File_No, Gs_Patient_File_Prefix)
+        If cmbSex.SelectedIndex = 0 Then Err.SetError(Me.cmbSex, "Cannot leave this Field blank") : Exit Sub
+        If cmbDoctor.SelectedIndex = 0 Then Err.SetError(Me.cmbDoctor, "Cannot leave this Field blank") : Exit Sub
+        If txtMobile.Text = "" Then Err.SetError(Me.txtMobile, "Cannot leave this Field blank") : Exit Sub
+        Dim Disease As String = ""
+        For intC As Integer = 0 To clbDisease.Items.Count - 1
+            If clbDisease.GetItemChecked(intC) Then Disease = Disease & GetItemData(clbDisease, intC) & ","
+        Next
+        If Disease <> "" Then Disease = Mid(Disease, 1, Disease.Length - 1)
+        ' The chosen photo is copied to ImagePath; a cleared one is deleted and saved as no image.
+        ' Errors are swallowed, as in cmdEdit_Click.
+        Try
+            Directory.CreateDirectory(IIf(Path = "", patpath + "Images\PatPhoto", Path + "\PatPhoto"))
+            If ClearI = 0 Then File.Copy(ofdPatientPhoto.FileName, ImagePath, True) Else File.Delete(imageCell) : ImagePath = ""
+        Catch ex As Exception
+        End Try
+        State()
+        Sql = "insert into patient_details(patient_title,patient_firstname,patient_lastname,patient_mi,patient_regno" & _
+            ",patient_phone,patient_fax,patient_mobile,patient_sex,patient_doctor,patient_dob,patient_address1,patient_address2" & _
+            ",patient_zip,patient_city,patient_state,patient_country,patient_nationality,patient_email,patient_insurance" & _
+            ",patient_insurance_no,patient_reference,patient_group,patient_medication,patient_disease,patient_genitic" & _
+            ",patient_image,patinet_notes,Patient_Marital,Patient_employeer,Patient_occupation,patient_entrydate,patient_status)" & _
+            " values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,1)"
+        cmd.Parameters.Clear()
+        For Each v As Object In New Object() {CStr(GetItemData(Me.cmbTitle)), Trim(txtFirstname.Text), Trim(txtLastName.Text), _
+                Trim(txtMI.Text), Trim(txtFile.Text), Trim(txtPhone.Text), Trim(txtFax.Text), Trim(txtMobile.Text), _
+                CStr(GetItemData(Me.cmbSex)), CStr(GetItemData(Me.cmbDoctor)), Format(dtpBirth.Value, LocalFormat), _
+                Trim(txtAddress1.Text), Trim(txtAddress2.Text), Trim(txtZip.Text), Trim(txtCity.Text), Trim(txtState.Text), _
+                CStr(GetItemData(Me.cmbCountry)), CStr(GetItemData(Me.cmbNationality)), Trim(txtEmail.Text), _
+                CStr(GetItemData(Me.cmbInsurance)), Trim(txtInsurance.Text), CStr(GetItemData(Me.cmbReferral)), _
+                CStr(GetItemData(Me.cmbGroup)), Trim(txtMedication.Text), Disease, CStr(GetItemData(Me.cmbGenitic)), ImagePath, _
+                Trim(txtNotes.Text), CStr(GetItemData(Me.cmbmarital)), Me.txtemployeer.Text, Me.txtoccupation.Text, _
+                Format(dtpEntry.Value, LocalFormat)}
+            cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+        Next
+        cmd.CommandText = Sql
+        cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
+        ImagePath = ""
+        MsgBox(msgSuccess, MsgBoxStyle.OkOnly, msgTitle)
+        clearME()
         gridView()
     End Sub
 

@@ -187,9 +187,9 @@ Partial Public Class frmPatFile
                 Exit Sub
             End If
 
-            ' The kept name includes the leading backslash, e.g. "C:\pics\a.jpg" gives "\a.jpg",
-            ' so the later concatenation adds no separator.
-            imgname = ImagePath.Substring(ImagePath.LastIndexOf("\"))
+            ' The kept name includes the leading backslash (slash under Mono), e.g. "C:\pics\a.jpg"
+            ' gives "\a.jpg", so the later concatenation adds no separator.
+            imgname = ImagePath.Substring(ImagePath.LastIndexOfAny({"\"c, "/"c}))
             pbPatient.ImageLocation = ofdPatientPhoto.FileName
             ' When the database is not the default one under the application folder, photos go
             ' beside the database's parent folder. Example: "D:\Data\database\BCG08.mdb" drops its
@@ -434,6 +434,11 @@ Partial Public Class frmPatFile
                 cmd.CommandText = SQ
                 cmd.ExecuteNonQuery()
             Next
+            ' Then the invoices themselves.
+            cmd.CommandText = "Delete * from invoices where inv_patientId = ?"
+            cmd.Parameters.AddWithValue("@p0", patientId)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
 
 
             State()

@@ -403,6 +403,7 @@ Partial Public Class frmPatFile
         End With
         Gs_SelectionFormula = "{PATIENT_DETAILS.patientId}=" & patientId
         frmphotoreport.CrystalReportViewer1.ReportSource = rpt
+        frmphotoreport.CrystalReportViewer1.SelectionFormula = Gs_SelectionFormula
         frmphotoreport.Text = "Customers File"
         frmphotoreport.Show()
         Me.Cursor = Cursors.Arrow

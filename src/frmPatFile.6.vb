@@ -164,9 +164,10 @@ Partial Public Class frmPatFile
                 I = .CurrentCell.RowIndex
                 patientId = .Rows(I).Cells(0).Value.ToString
                 clickS = True
+                ' Read before txtSePatient is set, since its new search refills the grid.
+                PatLastName.Text = .Rows(I).Cells(5).Value.ToString
                 txtSePatient.Text = .Rows(I).Cells(4).Value.ToString
                 cmbSePatient.SelectedIndex = 0
-                PatLastName.Text = .Rows(I).Cells(5).Value.ToString
                 PatLastName.Enabled = True
             End With
             gridResult.Visible = False
