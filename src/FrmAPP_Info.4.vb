@@ -20,6 +20,47 @@ Partial Public Class FrmAPP_Info
     Friend WithEvents grdpatient As System.Windows.Forms.DataGridView
 
 #Region " Codes "
+    ''' <summary>
+    ''' Opens an existing appointment for edit, follow-up or invoice: fills the fields with it and
+    ''' sets what those buttons read (AppID, ISEDIT, TXTFORM, Dt, StrFrom, cmbPatient).
+    ''' </summary>
+    Public Sub LoadAppointment(ByVal id As Integer)
+        Dim app As New DataTable
+        State()
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@id", id)
+        cmd.CommandText = "select appointments.*, patient_firstname+' '+patient_lastname as Name, patient_mobile from appointments inner join PATIENT_DETAILS on PATIENT_DETAILS.patientId = appointments.app_patientId where appId = ?"
+        ad.SelectCommand = cmd
+        ad.Fill(app)
+        cmd.Parameters.Clear()
+        If app.Rows.Count = 0 Then Exit Sub
+        With app.Rows(0)
+            AppID = id
+            ISEDIT = True
+            Dt = .Item("app_date_modified")
+            StrFrom = Format(.Item("app_time_from"), "HH:mm")
+            TXTFORM = Format(.Item("app_time_from"), "t")
+            DtPicker.Value = Dt
+            SelectCombo(cmbDoctor, .Item("app_doctor"), "")
+            CmbFrom.SelectedIndex = CmbFrom.FindStringExact(StrFrom)
+            CmbTo.SelectedIndex = CmbTo.FindStringExact(Format(.Item("app_time_to"), "HH:mm"))
+            CmbStatus.SelectedIndex = .Item("app_status")
+            Txtpatient.Text = .Item("Name")
+            patientId = .Item("app_patientId")
+            PatId = patientId
+            TxtMobile.Text = .Item("patient_mobile").ToString
+            TxtNotes.Text = .Item("Notes").ToString
+        End With
+        cmbPatient.Items.Clear()
+        LoadComboAdd(cmbPatient, "PATIENT_DETAILS", "select patientId as code,patient_firstname+' '+patient_lastname as name from PATIENT_DETAILS where patient_doctor in (" & allEmp & ") order by patient_firstname", "-Select-", "-Add New-", 0)
+        SelectCombo(cmbPatient, patientId, "")
+        Panel1.Visible = False
+        PnlPatient.Visible = False
+        ' Edit, follow-up and invoice apply to the saved appointment; a new save does not.
+        FormValidate(Me)
+        cmdSave.Enabled = False
+    End Sub
+
     Private Sub CmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         If cmbDoctor.Text <> "" Then
             If Not Dr.IsClosed Then Dr.Close()

@@ -37,10 +37,10 @@ Partial Public Class FrmAPP_Info
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents Label27 As System.Windows.Forms.Label
 
-    Private Sub FrmAPP_Info_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmAPP_Info_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         TopMost = True
     End Sub
-    Private Sub APP_Info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub APP_Info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LOADING = True
         MdiParent = Main
@@ -64,6 +64,7 @@ Partial Public Class FrmAPP_Info
         cmbDoctor.Items.Clear()
         LoadComboAdd(cmbDoctor, "EMPLOYEES", "select empId as code,emp_firstname+' '+emp_lastname as name from EMPLOYEES where emp_designation<>2 And empId In (" & All_Doctors & ")  order by emp_firstname", "-Select-", "-Add New-", 0)
         LoadCombo(cmbTitle, "TITLES", "select TitleId as code,Title as name from TITLES order by Title", "Select", 0)
+        CmbStatus.Items.Clear()
         LoadCombo(CmbStatus, "App_Status", "Select StatusId as code,Status as name from App_Status", "--Select-", 0)
         LoadCombo(cmbSex, "sex", "select sexid as code,sex as name from sex order by sex", "Select", 0)
         LoadComboAdd(ComboBox2, "EMPLOYEES", "select empId as code,emp_firstname+' '+emp_lastname as name from EMPLOYEES where emp_designation<>2 And empId In (" & All_Doctors & ")  order by emp_firstname", "-Select-", "", 0)

@@ -36,6 +36,16 @@ Public Class frmApp
         grdApp.Columns(5).DefaultCellStyle.Format = "HH:mm"
     End Sub
 
+    ''' <summary>
+    ''' Opening a row loads that appointment into the appointment form for edit.
+    ''' </summary>
+    Private Sub grdApp_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdApp.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        FrmAPP_Info.MdiParent = Main
+        FrmAPP_Info.Show()
+        FrmAPP_Info.LoadAppointment(grdApp.Rows(e.RowIndex).Cells(0).Value)
+    End Sub
+
     Private Sub CmbSePatient_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbSePatient.SelectedIndexChanged
         If Visible Then Lsub_Refresh()
     End Sub
