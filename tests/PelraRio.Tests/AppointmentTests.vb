@@ -8,6 +8,9 @@ Public Class AppointmentTests
 
     ' A Monday: the provider's day-off codes run 0 Saturday .. 6 Friday, so Monday is 2.
     Private Shared ReadOnly Day As Date = #1/7/2030#
+    ' The customers' ids after FreshBooked or FreshPair.
+    Private Const Ann As Integer = 1
+    Private Const Ray As Integer = 2
 
     ''' <summary>
     ''' Empties the tables the jobs use, puts back the seeded provider (09:00-17:00, 30-minute
@@ -50,6 +53,20 @@ Public Class AppointmentTests
         Sql("insert into appointments (app_patientId, app_doctor, app_status, app_date_created, app_date_modified, app_time_from, app_time_to, Notes) values (?, 1, ?, ?, ?, ?, ?, 'note')", patient, status, Date.Today, Day.AddDays(days), from, till)
         Return Scalar("select max(appId) from appointments")
     End Function
+
+    ''' <summary>
+    ''' Fresh, then Ann Lee (customer 1) booked at 10:00-10:30 on Day; returns the appointment's id.
+    ''' </summary>
+    Private Shared Function FreshBooked() As Integer
+        Fresh()
+        Return App(Customer("Ann", "Lee", "0551"), "10:00", "10:30")
+    End Function
+
+    Private Shared Sub FreshPair()
+        Fresh()
+        Customer("Ann", "Lee", "0551")
+        Customer("Ray", "Moss", "0552")
+    End Sub
 
     Private Shared Function Count(ByVal table As String) As Integer
         Return Num("select count(*) from " & table)
@@ -244,9 +261,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub SaveClashRules()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim ray = Customer("Ray", "Moss", "0552")
+                   FreshPair()
                    App(ann, "10:00", "11:00")
                    App(ann, "09:00", "09:30", 2)
                    App(ray, "16:00", "16:30", 3)
@@ -357,9 +372,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub ListFiltersRefreshesAndOpensRow()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim ray = Customer("Ray", "Moss", "0552")
+                   FreshPair()
                    Dim id = App(ann, "10:00", "10:30", 2)
                    App(ray, "11:00", "11:30")
                    ClickMenu(Forms.Main.mnuAppList)
@@ -396,9 +409,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub EditMovesAppointment()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim id = App(ann, "10:00", "10:30")
+                   Dim id = FreshBooked()
                    Dim f = OpenApp(id)
                    Slots(f, "11:00", "12:00")
                    f.TxtNotes.Text = "moved"
@@ -414,10 +425,8 @@ Public Class AppointmentTests
     <Fact>
     Public Sub EditClashRules()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim ray = Customer("Ray", "Moss", "0552")
-                   Dim id = App(ann, "10:00", "10:30")
+                   Dim id = FreshBooked()
+                   Customer("Ray", "Moss", "0552")
                    App(ann, "11:00", "12:00")
                    App(ray, "15:00", "16:00")
                    Dim f = OpenApp(id)
@@ -442,9 +451,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub FollowUpBooksLaterDay()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim f = OpenApp(App(ann, "10:00", "10:30"))
+                   Dim f = OpenApp(FreshBooked())
                    f.DtPicker.Value = Day.AddDays(7)
                    Slots(f, "10:00", "10:30")
                    f.CmdFollow.PerformClick()
@@ -458,10 +465,9 @@ Public Class AppointmentTests
     <Fact>
     Public Sub FollowUpRules()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
+                   Dim id = FreshBooked()
                    App(ann, "11:00", "12:00", 1, 7)
-                   Dim f = OpenApp(App(ann, "10:00", "10:30"))
+                   Dim f = OpenApp(id)
                    f.DtPicker.Value = Day.AddDays(-7)
                    f.CmdFollow.PerformClick()
                    Assert.Equal(Date.Today, f.DtPicker.Value.Date)
@@ -482,9 +488,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub InvoiceFromAppointment()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim id = App(ann, "10:00", "10:30")
+                   Dim id = FreshBooked()
                    Dim f = OpenApp(id)
                    f.CmdInvoice.PerformClick()
                    Dim inv = Forms.frmInvoice
@@ -539,9 +543,7 @@ Public Class AppointmentTests
     <Fact>
     Public Sub ClearResetsForm()
         Ui.Run(Sub()
-                   Fresh()
-                   Dim ann = Customer("Ann", "Lee", "0551")
-                   Dim f = OpenApp(App(ann, "10:00", "10:30"))
+                   Dim f = OpenApp(FreshBooked())
                    Exec("insert into TIMINGS (Time_From, Time_To) values ('09:00', '09:30')")
                    f.PnlPatient.Visible = True
                    f.CmdClear.Visible = True
