@@ -26,31 +26,17 @@ Public Class AppointmentTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Ui's Exec and Scalar with several values (MySql.Data refuses one name twice): each value gets its own name.
-    ''' </summary>
-    Private Shared Function Sql(ByVal query As String, ParamArray values() As Object) As Object
-        MainModule.State()
-        MainModule.cmd.Parameters.Clear()
-        For i = 0 To values.Length - 1
-            MainModule.cmd.Parameters.AddWithValue("@v" & i, values(i))
-        Next
-        MainModule.cmd.CommandText = query
-        Sql = MainModule.cmd.ExecuteScalar
-        MainModule.cmd.Parameters.Clear()
-    End Function
-
     Private Shared Function Num(ByVal query As String, ParamArray values() As Object) As Integer
-        Return CInt(Sql(query, values))
+        Return CInt(Scalar(query, values))
     End Function
 
     Private Shared Function Customer(ByVal first As String, ByVal last As String, ByVal mobile As String, Optional ByVal status As Integer = 1) As Integer
-        Sql("insert into PATIENT_DETAILS (patient_firstname, patient_mi, patient_lastname, patient_mobile, patient_doctor, patient_status, patient_title, patient_regno) values (?, '', ?, ?, 1, ?, 1, ?)", first, last, mobile, status, mobile)
+        Scalar("insert into PATIENT_DETAILS (patient_firstname, patient_mi, patient_lastname, patient_mobile, patient_doctor, patient_status, patient_title, patient_regno) values (?, '', ?, ?, 1, ?, 1, ?)", first, last, mobile, status, mobile)
         Return Scalar("select max(patientId) from PATIENT_DETAILS")
     End Function
 
     Private Shared Function App(ByVal patient As Integer, ByVal from As String, ByVal till As String, Optional ByVal status As Integer = 1, Optional ByVal days As Integer = 0) As Integer
-        Sql("insert into appointments (app_patientId, app_doctor, app_status, app_date_created, app_date_modified, app_time_from, app_time_to, Notes) values (?, 1, ?, ?, ?, ?, ?, 'note')", patient, status, Date.Today, Day.AddDays(days), from, till)
+        Scalar("insert into appointments (app_patientId, app_doctor, app_status, app_date_created, app_date_modified, app_time_from, app_time_to, Notes) values (?, 1, ?, ?, ?, ?, ?, 'note')", patient, status, Date.Today, Day.AddDays(days), from, till)
         Return Scalar("select max(appId) from appointments")
     End Function
 
@@ -176,7 +162,7 @@ Public Class AppointmentTests
                                 New Object() {3, #2/5/2029#, #2/9/2029#, "1", True}}
                    For Each c In cases
                        Reset("Holidays")
-                       Sql("insert into Holidays (options, DateFrom, DateTo, ApplyTo) values (?, ?, ?, ?)", c(0), c(1), c(2), c(3))
+                       Scalar("insert into Holidays (options, DateFrom, DateTo, ApplyTo) values (?, ?, ?, ?)", c(0), c(1), c(2), c(3))
                        Boxes.Clear()
                        Pick(f)
                        Assert.Equal(If(c(4), "This Provider Is In Holiday", ""), String.Join("", Boxes))
@@ -348,7 +334,7 @@ Public Class AppointmentTests
     End Sub
 
     ' J7: the panel's Button3 opens the customer's full file in frmPatFile, filled, as an existing one.
-    <Fact(Skip:="frmPatFile's Load fails under Mono on this branch and leaves the test thread hung; the customer-file work mends it")>
+    <Fact>
     Public Sub PanelOpensCustomerFile()
         Ui.Run(Sub()
                    Fresh()
