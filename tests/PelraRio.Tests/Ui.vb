@@ -11,11 +11,14 @@ Public Module Ui
     Public Boxes As New List(Of String)
     ' The answers to give, in order; a box beyond them is answered No.
     Public Answers As New Queue(Of DialogResult)
+    ' An exception a form's event handler threw (Mono hands it to Application.ThreadException).
+    Private thrown As Exception
 
     Public Sub Run(ByVal action As Action)
         If host Is Nothing Then Start()
         Dim failure As Exception = Nothing
         Boxes.Clear()
+        thrown = Nothing
         host.Invoke(Sub()
                         Dim answerer As New System.Windows.Forms.Timer With {.Interval = 100}
                         AddHandler answerer.Tick, AddressOf AnswerBox
@@ -29,6 +32,7 @@ Public Module Ui
                             Answers.Clear()
                         End Try
                     End Sub)
+        If failure Is Nothing Then failure = thrown
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -36,6 +40,7 @@ Public Module Ui
         Dim ready As New System.Threading.ManualResetEvent(False)
         Dim uiThread As New System.Threading.Thread(Sub()
                                      System.Windows.Forms.Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+                                     AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) thrown = If(thrown, e.Exception)
                                      host = New Form
                                      Dim handle = host.Handle
                                      MainModule.ConnectClinic()
