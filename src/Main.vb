@@ -4,7 +4,8 @@
 Public Class Main
 
     Private Sub OpenForm(ByVal frm As Form)
-        frm.MdiParent = Me
+        ' A form already open on its own (e.g. the customer file from the appointment panel) stays so.
+        If Not frm.Visible Then frm.MdiParent = Me
         frm.Show()
         frm.Activate()
     End Sub

@@ -512,7 +512,7 @@ Public Class AppointmentTests
                    Dim closer As New System.Windows.Forms.Timer With {.Interval = 200}
                    AddHandler closer.Tick, Sub()
                                                For Each d In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
-                                                   d.DialogResult = DialogResult.Cancel
+                                                   Answer(d, DialogResult.Cancel)
                                                Next
                                            End Sub
                    closer.Start()

@@ -47,15 +47,20 @@ Public Class PatFileTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ' Picks a photo in the file dialog that cmdUpload opens (a timer closes the dialog).
+    ' Picks a photo in the file dialog that cmdUpload opens (a timer closes the dialog). The photo
+    ' stands alone in its folder and the dialog is given a second: Mono's dialog hangs when closed
+    ' while it still makes thumbnails of a folder's pictures.
     Private Function Upload(ByVal f As frmPatFile) As String
-        Dim photo As String = IO.Path.Combine(IO.Path.GetTempPath, "patfile-photo.jpg")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath, "patfile-photo")
+        If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+        IO.Directory.CreateDirectory(folder)
+        Dim photo As String = IO.Path.Combine(folder, "patfile-photo.jpg")
         IO.File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Images/null.jpg", photo, True)
         f.ofdPatientPhoto.FileName = photo
-        Dim closer As New System.Windows.Forms.Timer With {.Interval = 200}
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 1000}
         AddHandler closer.Tick, Sub()
                                     For Each d As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList
-                                        If d.Modal AndAlso d.GetType.Name = "DialogForm" Then d.DialogResult = DialogResult.Cancel
+                                        If d.Modal AndAlso d.GetType.Name = "DialogForm" Then Answer(d, DialogResult.Cancel)
                                     Next
                                 End Sub
         closer.Start()

@@ -13,16 +13,23 @@ Public Module Ui
     Public Answers As New Queue(Of DialogResult)
     ' An exception a form's event handler threw (Mono hands it to Application.ThreadException).
     Private thrown As Exception
+    ' The message boxes answered during the last Run, with their answers.
+    Private answered As New Dictionary(Of Form, DialogResult)
 
     Public Sub Run(ByVal action As Action)
         If host Is Nothing Then Start()
         Dim failure As Exception = Nothing
         Boxes.Clear()
         thrown = Nothing
+        answered.Clear()
         host.Invoke(Sub()
                         Dim answerer As New System.Windows.Forms.Timer With {.Interval = 100}
                         AddHandler answerer.Tick, AddressOf AnswerBox
                         answerer.Start()
+                        ' Each test starts with no form of the program open.
+                        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList
+                            If f IsNot host Then f.Close()
+                        Next
                         Try
                             action()
                         Catch ex As Exception
@@ -56,11 +63,21 @@ Public Module Ui
     Private Sub AnswerBox(ByVal sender As Object, ByVal e As EventArgs)
         For Each box As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList
             If box.GetType.Name = "MessageBoxForm" Then
-                Dim text = box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Boxes.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
-                box.DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.No)
+                If Not answered.ContainsKey(box) Then
+                    Dim text = box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Boxes.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
+                    answered(box) = If(Answers.Count > 0, Answers.Dequeue, DialogResult.No)
+                End If
+                Answer(box, answered(box))
             End If
         Next
+    End Sub
+
+    ' Gives a modal box its answer; set anew on every tick, since a value set before the box's
+    ' loop started is not taken again unless it changes.
+    Public Sub Answer(ByVal box As Form, ByVal result As DialogResult)
+        box.DialogResult = DialogResult.None
+        box.DialogResult = result
     End Sub
 
     ''' <summary>
