@@ -91,25 +91,24 @@ Public Module Ui
     ''' Runs SQL on the clinic database, values as parameters.
     ''' </summary>
     Public Function Exec(ByVal query As String, ParamArray values() As Object) As Integer
-        MainModule.State()
-        MainModule.cmd.Parameters.Clear()
-        For i As Integer = 0 To values.Length - 1
-            MainModule.cmd.Parameters.AddWithValue("@v" & i, values(i))
-        Next
-        MainModule.cmd.CommandText = query
-        Exec = MainModule.cmd.ExecuteNonQuery
+        Exec = Prepared(query, values).ExecuteNonQuery
         MainModule.cmd.Parameters.Clear()
     End Function
 
     Public Function Scalar(ByVal query As String, ParamArray values() As Object) As Object
+        Scalar = Prepared(query, values).ExecuteScalar
+        MainModule.cmd.Parameters.Clear()
+    End Function
+
+    ' The program's command with the query and its values, each under its own name.
+    Private Function Prepared(ByVal query As String, ByVal values() As Object) As Jet.JetCommand
         MainModule.State()
         MainModule.cmd.Parameters.Clear()
         For i As Integer = 0 To values.Length - 1
             MainModule.cmd.Parameters.AddWithValue("@v" & i, values(i))
         Next
         MainModule.cmd.CommandText = query
-        Scalar = MainModule.cmd.ExecuteScalar
-        MainModule.cmd.Parameters.Clear()
+        Return MainModule.cmd
     End Function
 
     ''' <summary>
