@@ -19,8 +19,13 @@ Partial Public Class FrmAPP_Info
             End If
             ' The text is trimmed before the test, so " 0551 " counts as numeric.
             Num = IsNumeric(Trim(Txtpatient.Text))
+            ' The panel opens before the refill, even when the search fails, and so that the grid
+            ' has its columns when they are set below (Mono makes none while the grid is hidden).
+            grdpatient.Visible = True
+            Panel1.Visible = True
+            PictureBox3.Visible = True
             ' Both combos need a selection. An index of -1 makes CByte throw, which skips the
-            ' refill while the panel below still opens.
+            ' refill.
             grdpatient.DataSource = PatientSearch(Num, CByte(cmbpn.SelectedIndex), CByte(cmbrec.SelectedIndex), Trim(Txtpatient.Text))
             ' Columns are addressed by position, so the search result must keep these six columns
             ' in this order.
@@ -35,10 +40,6 @@ Partial Public Class FrmAPP_Info
         Catch ex As Exception
 
         End Try
-        ' This runs after the Try, so the panel shows even when the search fails.
-        grdpatient.Visible = True
-        Panel1.Visible = True
-        PictureBox3.Visible = True
     End Sub
 
 #End Region

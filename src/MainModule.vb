@@ -190,7 +190,7 @@ Module MainModule
 
     Private Function FindItem(ByVal list As Object, ByVal code As Integer, ByVal text As String) As Integer
         For i As Integer = 0 To list.Items.Count - 1
-            If code <> 0 AndAlso GetItemData(list, i) = code Then Return i
+            If GetItemData(list, i) = code Then Return i
         Next
         If text <> "" Then Return list.FindStringExact(text)
         Return -1
@@ -232,10 +232,11 @@ Module MainModule
     End Function
 
     ''' <summary>
-    ''' Keeps only the digits of a box as it is typed.
+    ''' Keeps only the digits and the first decimal point of a box as it is typed.
     ''' </summary>
     Public Sub IsNumber(ByVal box As TextBox)
-        Dim digits As String = New String(box.Text.Where(Function(ch) Char.IsDigit(ch)).ToArray)
+        Dim point As Integer = box.Text.IndexOf(".")
+        Dim digits As String = New String(box.Text.Where(Function(ch, i) Char.IsDigit(ch) OrElse i = point).ToArray)
         If digits <> box.Text Then
             box.Text = digits
             box.SelectionStart = digits.Length

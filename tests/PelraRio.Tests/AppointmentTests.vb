@@ -184,6 +184,7 @@ Public Class AppointmentTests
                    Dim f = OpenForm()
                    f.Txtpatient.Text = "Ann"
                    Assert.True(f.Panel1.Visible)
+                   Assert.Equal({"Customer Name", "Mobile", "File#"}, f.grdpatient.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
                    Assert.Equal({ray}, f.grdpatient.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)))
                    f.cmbpn.SelectedIndex = 0
                    Assert.Equal(10, f.grdpatient.RowCount)

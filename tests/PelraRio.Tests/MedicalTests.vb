@@ -117,7 +117,7 @@ Public Class MedicalTests
     Private Shared Sub FillVisit(ByVal f As frmPatMedical)
         SelectCombo(f.cmbPatient, 1, "")
         SelectCombo(f.cmbDoctor, 1, "")
-        f.txtWeight.Text = "75"
+        f.txtWeight.Text = "75.5"
         f.txtPulse.Text = "66"
         f.txtCompla.Text = "HEADACHE"
         f.txtblood.Text = "B+"
@@ -150,7 +150,7 @@ Public Class MedicalTests
                        MoSch.Access_PatMedical = False
                    End Try
                    Assert.Equal({msgSuccess}, Ui.Boxes.ToArray)
-                   Assert.Equal(75.0, CDbl(Scalar("select rx_weight from RX where rx_patient=1 and rx_doctor=1 and rx_complaints='HEADACHE' and rx_visited_date=?", Date.Today)))
+                   Assert.Equal(75.5, CDbl(Scalar("select rx_weight from RX where rx_patient=1 and rx_doctor=1 and rx_complaints='HEADACHE' and rx_visited_date=?", Date.Today)))
                    Assert.Equal("B+", Scalar("select patient_Blood from PATIENT_DETAILS where patientId=1"))
                    Assert.Equal(1, f.gridPatMed.Rows.Count - If(f.gridPatMed.AllowUserToAddRows, 1, 0))
                    f.Close()
@@ -177,7 +177,7 @@ Public Class MedicalTests
                    Dim f = OpenAt(2)
                    Assert.Equal("90", f.txtWeight.Text)
                    Assert.Equal("O-", f.txtblood.Text)
-                   f.txtWeight.Text = "95"
+                   f.txtWeight.Text = "95.5"
                    f.txtblood.Text = "AB-"
                    Try
                        MoSch.Access_PatMedical = True
@@ -186,7 +186,7 @@ Public Class MedicalTests
                        MoSch.Access_PatMedical = False
                    End Try
                    Assert.Equal({msgSuccess}, Ui.Boxes.ToArray)
-                   Assert.Equal(95.0, CDbl(Scalar("select rx_weight from RX where rx_patient=2")))
+                   Assert.Equal(95.5, CDbl(Scalar("select rx_weight from RX where rx_patient=2")))
                    Assert.Equal("COLD", Scalar("select rx_complaints from RX where rx_patient=2"))
                    Assert.Equal("AB-", Scalar("select patient_Blood from PATIENT_DETAILS where patientId=2"))
                    f.Close()

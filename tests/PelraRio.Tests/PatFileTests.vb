@@ -184,23 +184,31 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J17: a grid row fills the form with that customer, the diseases checked.
+    ' J17: a grid row fills the form with that customer, the diseases checked; a customer with
+    ' no insurance or referral then shows -Select- in both lists.
     <Fact>
     Public Sub RowClickFillsForm()
         Ui.Run(Sub()
-                   Fresh("diseases")
+                   Fresh("diseases", "Patient_Insurances", "Referral")
                    Exec("insert into diseases values(28,'NONE'),(30,'ASTHMA'),(31,'DIABETES')")
+                   Exec("insert into Patient_Insurances values(1,'CARE')")
+                   Exec("insert into Referral values(1,'FRIEND')")
+                   Dim other = Customer("BOB", "RAY")
                    Dim id = Customer("ANN", "LEE", "0555")
-                   Exec("update patient_details set patient_disease='30,28', patient_city='CAIRO' where patientId=?", id)
-                   Dim f = OpenPicked()
+                   Exec("update patient_details set patient_disease='30,28', patient_city='CAIRO', patient_insurance=1, patient_reference=1 where patientId=?", id)
+                   Dim f = Open()
+                   ClickRow(f.gridPatient, f.gridPatient.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index)
                    Assert.Equal(id, f.patientId)
                    Assert.Equal("ANN", f.txtFirstname.Text)
                    Assert.Equal("0555", f.txtMobile.Text)
                    Assert.Equal("CAIRO", f.txtCity.Text)
                    Assert.Equal("Clinic Doctor", f.cmbDoctor.Text)
+                   Assert.Equal({"CARE", "FRIEND"}, {f.cmbInsurance.Text, f.cmbReferral.Text})
                    Assert.Equal({"NONE", "ASTHMA"}, f.clbDisease.CheckedItems.Cast(Of Object).Select(Function(x) x.ToString).OrderBy(Function(x) x.Length).ToArray)
                    Assert.True(f.cmdEdit.Enabled)
                    Assert.False(f.cmdSave.Enabled)
+                   ClickRow(f.gridPatient, f.gridPatient.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = other).Index)
+                   Assert.Equal({"-Select-", "-Select-"}, {f.cmbInsurance.Text, f.cmbReferral.Text})
                    f.Close()
                End Sub)
     End Sub
