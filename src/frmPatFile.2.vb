@@ -318,19 +318,42 @@ Partial Public Class frmPatFile
             ",patient_zip,patient_city,patient_state,patient_country,patient_nationality,patient_email,patient_insurance" & _
             ",patient_insurance_no,patient_reference,patient_group,patient_medication,patient_disease,patient_genitic" & _
             ",patient_image,patinet_notes,Patient_Marital,Patient_employeer,Patient_occupation,patient_entrydate,patient_status)" & _
-            " values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,1)"
+            " values(@title,@firstname,@lastname,@mi,@regno,@phone,@fax,@mobile,@sex,@doctor,@dob,@address1,@address2" & _
+            ",@zip,@city,@state,@country,@nationality,@email,@insurance,@insurance_no,@reference,@group,@medication" & _
+            ",@disease,@genitic,@image,@notes,@marital,@employeer,@occupation,@entrydate,1)"
         cmd.Parameters.Clear()
-        For Each v As Object In New Object() {CStr(GetItemData(Me.cmbTitle)), Trim(txtFirstname.Text), Trim(txtLastName.Text), _
-                Trim(txtMI.Text), Trim(txtFile.Text), Trim(txtPhone.Text), Trim(txtFax.Text), Trim(txtMobile.Text), _
-                CStr(GetItemData(Me.cmbSex)), CStr(GetItemData(Me.cmbDoctor)), Format(dtpBirth.Value, LocalFormat), _
-                Trim(txtAddress1.Text), Trim(txtAddress2.Text), Trim(txtZip.Text), Trim(txtCity.Text), Trim(txtState.Text), _
-                CStr(GetItemData(Me.cmbCountry)), CStr(GetItemData(Me.cmbNationality)), Trim(txtEmail.Text), _
-                CStr(GetItemData(Me.cmbInsurance)), Trim(txtInsurance.Text), CStr(GetItemData(Me.cmbReferral)), _
-                CStr(GetItemData(Me.cmbGroup)), Trim(txtMedication.Text), Disease, CStr(GetItemData(Me.cmbGenitic)), ImagePath, _
-                Trim(txtNotes.Text), CStr(GetItemData(Me.cmbmarital)), Me.txtemployeer.Text, Me.txtoccupation.Text, _
-                Format(dtpEntry.Value, LocalFormat)}
-            cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-        Next
+        cmd.Parameters.AddWithValue("@title", CStr(GetItemData(Me.cmbTitle)))
+        cmd.Parameters.AddWithValue("@firstname", Trim(txtFirstname.Text))
+        cmd.Parameters.AddWithValue("@lastname", Trim(txtLastName.Text))
+        cmd.Parameters.AddWithValue("@mi", Trim(txtMI.Text))
+        cmd.Parameters.AddWithValue("@regno", Trim(txtFile.Text))
+        cmd.Parameters.AddWithValue("@phone", Trim(txtPhone.Text))
+        cmd.Parameters.AddWithValue("@fax", Trim(txtFax.Text))
+        cmd.Parameters.AddWithValue("@mobile", Trim(txtMobile.Text))
+        cmd.Parameters.AddWithValue("@sex", CStr(GetItemData(Me.cmbSex)))
+        cmd.Parameters.AddWithValue("@doctor", CStr(GetItemData(Me.cmbDoctor)))
+        cmd.Parameters.AddWithValue("@dob", Format(dtpBirth.Value, LocalFormat))
+        cmd.Parameters.AddWithValue("@address1", Trim(txtAddress1.Text))
+        cmd.Parameters.AddWithValue("@address2", Trim(txtAddress2.Text))
+        cmd.Parameters.AddWithValue("@zip", Trim(txtZip.Text))
+        cmd.Parameters.AddWithValue("@city", Trim(txtCity.Text))
+        cmd.Parameters.AddWithValue("@state", Trim(txtState.Text))
+        cmd.Parameters.AddWithValue("@country", CStr(GetItemData(Me.cmbCountry)))
+        cmd.Parameters.AddWithValue("@nationality", CStr(GetItemData(Me.cmbNationality)))
+        cmd.Parameters.AddWithValue("@email", Trim(txtEmail.Text))
+        cmd.Parameters.AddWithValue("@insurance", CStr(GetItemData(Me.cmbInsurance)))
+        cmd.Parameters.AddWithValue("@insurance_no", Trim(txtInsurance.Text))
+        cmd.Parameters.AddWithValue("@reference", CStr(GetItemData(Me.cmbReferral)))
+        cmd.Parameters.AddWithValue("@group", CStr(GetItemData(Me.cmbGroup)))
+        cmd.Parameters.AddWithValue("@medication", Trim(txtMedication.Text))
+        cmd.Parameters.AddWithValue("@disease", Disease)
+        cmd.Parameters.AddWithValue("@genitic", CStr(GetItemData(Me.cmbGenitic)))
+        cmd.Parameters.AddWithValue("@image", ImagePath)
+        cmd.Parameters.AddWithValue("@notes", Trim(txtNotes.Text))
+        cmd.Parameters.AddWithValue("@marital", CStr(GetItemData(Me.cmbmarital)))
+        cmd.Parameters.AddWithValue("@employeer", Me.txtemployeer.Text)
+        cmd.Parameters.AddWithValue("@occupation", Me.txtoccupation.Text)
+        cmd.Parameters.AddWithValue("@entrydate", Format(dtpEntry.Value, LocalFormat))
         cmd.CommandText = Sql
         cmd.ExecuteNonQuery()
         cmd.Parameters.Clear()
