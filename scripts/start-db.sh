@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
-# Starts the clinic's MariaDB server on loopback and loads the schema when the database is new.
-# The values come from src/clinic.config (the same setting the program reads).
+# Starts the clinic's MariaDB server on loopback and loads the schema into the program's and the
+# tests' databases when they are new. The values come from src/clinic.config (the same setting
+# the program reads) and tests/PelraRio.Tests/clinic.config (the tests' database).
 set -euo pipefail
 here=$(cd "$(dirname "$0")/.." && pwd)
 conf="$here/src/clinic.config"
@@ -21,8 +22,12 @@ fi
 mariadb --socket="$sock" -e "CREATE USER IF NOT EXISTS '$user'@'localhost' IDENTIFIED BY '$pass';
   CREATE USER IF NOT EXISTS '$user'@'127.0.0.1' IDENTIFIED BY '$pass';
   GRANT ALL ON *.* TO '$user'@'localhost'; GRANT ALL ON *.* TO '$user'@'127.0.0.1';"
-if ! mariadb --socket="$sock" -e "USE \`$db\`" 2>/dev/null; then
-  mariadb --socket="$sock" -e "CREATE DATABASE \`$db\`"
-  mariadb --socket="$sock" "$db" < "$here/src/database/clinic.sql"
-fi
-echo "MariaDB ready on $host:$port, database $db"
+# The program's database, then the tests' own (named in the tests' clinic.config).
+for conf in "$conf" "$here/tests/PelraRio.Tests/clinic.config"; do
+  db=$(get database)
+  if ! mariadb --socket="$sock" -e "USE \`$db\`" 2>/dev/null; then
+    mariadb --socket="$sock" -e "CREATE DATABASE \`$db\`"
+    mariadb --socket="$sock" "$db" < "$here/src/database/clinic.sql"
+  fi
+  echo "MariaDB ready on $host:$port, database $db"
+done

@@ -2,8 +2,9 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs test code on one WinForms thread over the clinic database the program connects to, and
-''' answers the message boxes the program opens (recording their texts).
+''' Runs test code on one WinForms thread over the tests' own database (this folder's
+''' clinic.config, copied beside the tests in place of the program's), and answers the message
+''' boxes the program opens (recording their texts).
 ''' </summary>
 Public Module Ui
     Private host As Form
@@ -88,7 +89,7 @@ Public Module Ui
     End Sub
 
     ''' <summary>
-    ''' Runs SQL on the clinic database, values as parameters.
+    ''' Runs SQL on the tests' database, values as parameters.
     ''' </summary>
     Public Function Exec(ByVal query As String, ParamArray values() As Object) As Integer
         Exec = Prepared(query, values).ExecuteNonQuery
