@@ -79,10 +79,13 @@ Public Class PackageForm
             Err.Clear()
         End If
         Dim i, Id As Integer
-        Sql = "Insert into PackageData(PackageName,Price) values ('" & Replace(Trim(TXTPackageName.Text), "'", "''") & "'," & txtPrice.Text & ")"
+        Sql = "Insert into PackageData(PackageName,Price) values ('" & Replace(Trim(TXTPackageName.Text), "'", "''") & "',?)"
 
         cmd.CommandText = Sql
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@price", CDec(txtPrice.Text))
         cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
         Sql = "Select max(id) from PackageData"
         cmd.CommandText = Sql
 
@@ -236,13 +239,15 @@ Public Class PackageForm
         End If
 
         If Trim(TextBox3.Text) <> "" AndAlso IsNumeric(Trim(TextBox3.Text)) Then
-            If where = "" Then where = " where PackageData.Price = " & Trim(TextBox3.Text) Else where &= " and PackageData.Price = " & Trim(TextBox3.Text)
+            If where = "" Then where = " where PackageData.Price = ?" Else where &= " and PackageData.Price = ?"
+            cmd.Parameters.AddWithValue("@price", CDec(Trim(TextBox3.Text)))
         End If
         Sql &= where & Orderby
 
         cmd.CommandText = Sql
         ad.SelectCommand = cmd
         ad.Fill(ds, "MainCharges")
+        cmd.Parameters.Clear()
         DataGridView1.DataSource = ds.Tables("MainCharges")
         With DataGridView1
             .Columns(0).Visible = False
@@ -252,6 +257,7 @@ Public Class PackageForm
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         Try
 
         Catch ex As Exception
@@ -320,10 +326,13 @@ Public Class PackageForm
             Err.Clear()
         End If
         Dim i As Integer
-        Sql = "update PackageData set PackageName='" & Replace(Trim(TXTPackageName.Text), "'", "''") & "',Price=" & txtPrice.Text & " where id=" & PackageId
+        Sql = "update PackageData set PackageName='" & Replace(Trim(TXTPackageName.Text), "'", "''") & "',Price=? where id=" & PackageId
 
         cmd.CommandText = Sql
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@price", CDec(txtPrice.Text))
         cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
         Sql = "Delete * from PackageDetailes where Packageid=" & PackageId
 
         cmd.CommandText = Sql

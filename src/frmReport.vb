@@ -311,10 +311,10 @@ Public Class frmReport
                 myText = "Customers List By Referral"
             Case ReportsType.PATIENTS_LIST_group
                 crpt = New Crt_Patient_Group
-                myText = "Customers List By Provider"
+                myText = "Customers List By Group"
             Case ReportsType.PATIENTS_LIST_group_view
                 crpt = New CRT_Patient_Group_view
-                myText = "Customers List By Provider"
+                myText = "Customers List By Group"
             Case ReportsType.PROFIT_LOSS
                 crpt = New CrptProfit_Loss
                 myText = "Profit & Loss"
@@ -478,12 +478,14 @@ Public Class frmReport
             myTab.Location = appPath
         Next myTab
 
-        Dim crpt0 As New crptPurchase_info_logo
-        Dim crpt01 As New crptPurchase_info
-        Dim crpt1 As New crptDespence_info
-        Dim crpt11 As New crptDespence_info_logo
-        Dim crpt2 As New CRT_INVOICE_BRITISH
-        Dim crpt22 As New CRT_INVOICE_BRITISH_logo
+        ' The shown report, under the one of these types that it is; the others stay Nothing, and
+        ' the Try around each subreport loop passes them by.
+        Dim crpt0 As crptPurchase_info_logo = TryCast(crpt, crptPurchase_info_logo)
+        Dim crpt01 As crptPurchase_info = TryCast(crpt, crptPurchase_info)
+        Dim crpt1 As crptDespence_info = TryCast(crpt, crptDespence_info)
+        Dim crpt11 As crptDespence_info_logo = TryCast(crpt, crptDespence_info_logo)
+        Dim crpt2 As CRT_INVOICE_BRITISH = TryCast(crpt, CRT_INVOICE_BRITISH)
+        Dim crpt22 As CRT_INVOICE_BRITISH_logo = TryCast(crpt, CRT_INVOICE_BRITISH_logo)
 
         With crpt0
             Dim i
@@ -574,6 +576,12 @@ Public Class frmReport
         ' opens it at 75%.
         rptViewer.Zoom(75)
 
+    End Sub
+    ''' <summary>
+    ''' The viewer's report is disposed with the window, releasing what the engine holds for it.
+    ''' </summary>
+    Private Sub frmReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If rptViewer.ReportSource IsNot Nothing Then CType(rptViewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Dispose()
     End Sub
     ''' <summary>
     ''' Gs_SelectionFormula is shared, so it is cleared here. Otherwise the next report opened would

@@ -47,7 +47,7 @@ Public Class frmfollowupcall
     timestr = Dtdate.Value.ToShortDateString
     timestr &= " 00:00:00"
     Sql = "SELECT followup_call.follow_id, PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname AS name, EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS provider, followup_call.follow_date, followup_call.follow_time, PATIENT_DETAILS.patient_mobile, PATIENT_DETAILS.patient_phone,followup_call.follow_Notes FROM (followup_call INNER JOIN PATIENT_DETAILS ON followup_call.follow_patientid = PATIENT_DETAILS.patientId) INNER JOIN EMPLOYEES ON followup_call.follow_doctorid = EMPLOYEES.empId "
-    cmd.CommandText = Sql & " where EMPLOYEES.empId in (" & All_Doctors & ") and PATIENT_DETAILS.patient_doctor in (" & All_Doctors & ") and follow_date=#" & Dtdate.Value.ToShortDateString & "# " & docstr
+    cmd.CommandText = Sql & " where EMPLOYEES.empId in (" & All_Doctors & ") and PATIENT_DETAILS.patient_doctor in (" & All_Doctors & ") and follow_date=#" & Format(Dtdate.Value, LocalFormat) & "# " & docstr
     ad.SelectCommand = cmd
     ad.Fill(ds, "followup_call")
     gridfollowup.DataSource = ds.Tables("followup_call")
@@ -176,7 +176,7 @@ Public Class frmfollowupcall
     If Dtdate.Value < Date.Today Then
       MsgBox("Cannot enter date befor today", MsgBoxStyle.Information, msgTitle)
       Exit Sub
-    ElseIf Dtdate.Value = Date.Today Then
+    ElseIf Dtdate.Value.Date = Date.Today Then
       dttime.Format = DateTimePickerFormat.Time
       ' Only the short time strings are compared, so seconds do not count. For example, 14:05:30
       ' against a current 14:05:50 gives two equal strings, and the edit is allowed.
@@ -228,6 +228,7 @@ Public Class frmfollowupcall
     Dtdate.Value = Date.Today
     dttime.Value = Date.Now
     txtNotes.Text = ""
+    folloid = 0
     CheckBox1.Checked = False
     cmdsave.Enabled = True
     FormValidate(Me)
@@ -263,7 +264,7 @@ Public Class frmfollowupcall
      "followup_call.follow_time,PATIENT_DETAILS.patient_mobile,PATIENT_DETAILS.patient_phone,PATIENT_DETAILS.patient_email,followup_call.follow_notes " & _
      "FROM (followup_call " & _
      " INNER JOIN PATIENT_DETAILS  ON PATIENT_DETAILS.patientId = followup_call.follow_patientid) INNER JOIN " & _
-     "EMPLOYEES ON EMPLOYEES.empId = followup_call.follow_doctorid where follow_doctorid in (" & All_Doctors & ") and follow_date=# " & Dtdate.Value.ToShortDateString & " #"
+     "EMPLOYEES ON EMPLOYEES.empId = followup_call.follow_doctorid where follow_doctorid in (" & All_Doctors & ") and follow_date=# " & Format(Dtdate.Value, LocalFormat) & " #"
     cmd.CommandText = Sql
     cmd.ExecuteNonQuery()
     Gs_SelectionFormula = ""

@@ -124,6 +124,13 @@ Public Class FollowupPackageTests
                            .cmdedit.PerformClick()
                            Assert.Equal(msgEdited, Boxes.Last)
                            Assert.Equal(1, CInt(Scalar("select count(*) from followup_call where follow_id=4 and follow_time='11:00:00' and follow_notes like 'moved call%'")))
+                           ' Clear lets go of the row: Delete then has nothing to delete.
+                           .Dtdate.Value = day
+                           ClickCell(.gridfollowup, 0, 1)
+                           .cmdClear.PerformClick()
+                           Ui.Answers.Enqueue(DialogResult.Yes)
+                           .cmddelete.PerformClick()
+                           Assert.Equal(1, CInt(Scalar("select count(*) from followup_call where follow_id=4")))
                            .Dtdate.Value = day
                            ClickCell(.gridfollowup, 0, 1)
                            Ui.Answers.Enqueue(DialogResult.Yes)
@@ -248,10 +255,10 @@ Public Class FollowupPackageTests
                        Move(.Button1, .TreatGrid, 2)
                        Move(.Button1, .TreatGrid, 1)
                        .TXTPackageName.Text = "Smile"
-                       .txtPrice.Text = "90.5"
+                       .txtPrice.Text = "1,090.5"
                        .cmdSave.PerformClick()
                        Assert.Equal({msgSuccess}, Boxes)
-                       Assert.Equal(90.5, CDbl(Scalar("select Price from PackageData where PackageName='Smile'")))
+                       Assert.Equal(1090.5, CDbl(Scalar("select Price from PackageData where PackageName='Smile'")))
                        Assert.Equal("1:1,1:2", Scalar("select group_concat(concat(Quantity,':',TratId) order by TratId) from PackageDetailes where Packageid=1"))
                        Assert.Equal(0, .DataGridView2.Rows.Count)
                        Exec("insert into PackageData(PackageName,Price) values ('Fresh',30)")
@@ -260,16 +267,18 @@ Public Class FollowupPackageTests
                        .TextBox2.Text = ""
                        .TextBox3.Text = "30"
                        Assert.Equal("Fresh", .DataGridView1.Rows(0).Cells(1).Value)
-                       .TextBox3.Text = "90.5"
+                       .TextBox3.Text = "1,090.5"
                        ClickCell(.DataGridView1, 0, 1)
                        Assert.Equal("Smile", .TXTPackageName.Text)
                        Assert.Equal("Cleaning,Whitening", Names(.DataGridView2))
                        Move(.Button2, .DataGridView2, 1)
                        .TXTPackageName.Text = "Big smile"
+                       .txtPrice.Text = "1,100"
                        .cmdEdit.PerformClick()
                        Assert.Equal(msgEdited, Boxes.Last)
                        Assert.Equal(1, CInt(Scalar("select TratId from PackageDetailes where Packageid=1")))
                        Assert.Equal("Big smile", Scalar("select PackageName from PackageData where id=1"))
+                       Assert.Equal(1100, CDbl(Scalar("select Price from PackageData where id=1")))
                        ClickCell(.DataGridView1, 0, 1)
                        Ui.Answers.Enqueue(DialogResult.Yes)
                        .cmdDelete.PerformClick()

@@ -16,6 +16,11 @@ Public Class ReportTests
                    Assert.Contains("{invoices.inv_patientId} = 7", shown)
                    Assert.Contains("Dr Lee", shown)
                    Assert.Equal("Profit & Loss Report", Forms.frmReport.Text)
+                   ' A purchase order's subreport is pointed at the database on the report shown.
+                   MainModule.ReportState()
+                   MainModule.Gd_Report = ReportsType.purchase_info
+                   Forms.frmReport.Show()
+                   Assert.Contains("Subreport: Made", Forms.frmReport.rptViewer.Text)
                End Sub)
     End Sub
 
