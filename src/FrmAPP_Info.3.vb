@@ -157,9 +157,9 @@ Partial Public Class FrmAPP_Info
         PatId = Dr.Item("PatientId")
         Dr.Close()
         DocID = GetItemData(cmbDoctor)
-        ' From here on PatId equals patientId, which ClearFrm resets to 0. A 0 makes the block
-        ' below insert a new patient.
-        PatId = patientId
+        ' From here on PatId equals patientId: the customer picked in the grid, else the one
+        ' found by name.
+        If patientId = 0 Then patientId = PatId Else PatId = patientId
         DocID = GetItemData(cmbDoctor)
 
         State()

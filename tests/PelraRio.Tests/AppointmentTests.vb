@@ -201,7 +201,8 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J5: a complete booking of a known customer is saved with its day, slots and status.
+    ' J5: a complete booking of a known customer, picked in the grid or typed by full name, is
+    ' saved with its day, slots and status.
     <Fact>
     Public Sub SaveBooksAppointment()
         Ui.Run(Sub()
@@ -214,6 +215,14 @@ Public Class AppointmentTests
                    Assert.Equal({"Data Saved Successfully!!!"}, Boxes)
                    Assert.False(f.Visible)
                    Assert.Equal(1, Num("select count(*) from appointments where app_patientId=? and app_doctor=1 and app_status=1 and app_date_modified=? and app_time_from='10:00' and app_time_to='11:00' and Notes='first visit'", ann, Day))
+                   f = Pick(OpenForm())
+                   f.Txtpatient.Text = "Ann Lee"
+                   f.TxtMobile.Text = "0551"
+                   Slots(f, "11:00", "11:30")
+                   f.CmbStatus.SelectedIndex = 1
+                   f.cmdSave.PerformClick()
+                   Assert.Equal(1, Count("PATIENT_DETAILS"))
+                   Assert.Equal(2, Num("select count(*) from appointments where app_patientId=?", ann))
                End Sub)
     End Sub
 
