@@ -126,9 +126,10 @@ Partial Public Class FrmAPP_Info
                 ' An unknown id leaves the form with the patient panel hidden and the detail
                 ' fields unchanged.
                 If Not Dr.HasRows Then
+                    Dr.Close()
                     Exit Sub
                 Else
-                    TxtMobile.Text = Dr("patient_mobile")
+                    TxtMobile.Text = Dr("patient_mobile").ToString
                     SelectCombo(cmbTitle, Dr("patient_title"), "")
 
                 End If
@@ -146,16 +147,18 @@ Partial Public Class FrmAPP_Info
                         CmdInvoice.Enabled = False
                         PnlPatient.Visible = True
                         TXTFirst.Text = Dr("patient_firstname")
-                        TXTMed.Text = Dr("patient_mi")
+                        TXTMed.Text = Dr("patient_mi").ToString
                         TXTLast.Text = Dr("patient_lastname")
-                        TXTMob.Text = Dr("patient_mobile")
+                        TXTMob.Text = Dr("patient_mobile").ToString
                     Else
                         HasInvoice = True
                         CmdInvoice.Enabled = True
                     End If
+                    Dr.Close()
                 End If
             End If
         Catch ex As Exception
+            MsgBox("Cannot load this customer: " & ex.Message, MsgBoxStyle.Critical, Clinic)
         End Try
     End Sub
 #End Region

@@ -112,7 +112,7 @@ Partial Public Class FrmAPP_Info
                 frmDoctorStuff.Show()
             Else
                 State()
-                If Dr.IsClosed Then Dr.Close()
+                If Not Dr.IsClosed Then Dr.Close()
 
                 '=======Check Provider Day Off
                 Strsql = "select * from employees where empid=" & DocID
@@ -154,6 +154,7 @@ Partial Public Class FrmAPP_Info
                                 ' changes. Exit Sub stops the rest of this run.
                                 cmbDoctor.SelectedIndex = 0
                                 Me.Cursor = Cursors.Default
+                                Dr.Close()
                                 Exit Sub
                             End If
                         Catch ex As Exception
@@ -171,7 +172,7 @@ Partial Public Class FrmAPP_Info
                 State()
 
                 '=========Check Provider Holiday Day Off
-                If Dr.IsClosed Then Dr.Close()
+                If Not Dr.IsClosed Then Dr.Close()
                 Strsql = "select * from Holidays "
                 cmd.CommandText = Strsql
                 Dim Options As Byte
@@ -283,7 +284,7 @@ out:
 
         ' When the provider row is missing, this returns before CmbFrom and CmbTo are cleared, so
         ' they keep their previous lists.
-        If Not Dr.HasRows Then Exit Sub
+        If Not Dr.HasRows Then Dr.Close() : Exit Sub
 
         StartWorkTime = Format(Dr.Item("emp_starttime"), "HH:mm")
         CloseWorkTime = Format(Dr.Item("emp_closetime"), "HH:mm")

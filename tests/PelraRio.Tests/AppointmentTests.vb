@@ -172,7 +172,7 @@ Public Class AppointmentTests
     End Sub
 
     ' J4: typing a name or a mobile lists matches by last or first name and record count; a row
-    ' click fills the customer.
+    ' click fills the customer, or tells that it cannot.
     <Fact>
     Public Sub SearchGridFindsAndRowClickFills()
         Ui.Run(Sub()
@@ -198,6 +198,10 @@ Public Class AppointmentTests
                    Assert.Equal("0777", f.TxtMobile.Text)
                    Assert.False(f.Panel1.Visible)
                    Assert.True(f.CmdInvoice.Enabled)
+                   Exec("update PATIENT_DETAILS set patient_status=null")
+                   f.Txtpatient.Text = "077"
+                   ClickRow(f.grdpatient, 0)
+                   Assert.StartsWith("Cannot load this customer: ", Assert.Single(Boxes))
                End Sub)
     End Sub
 
@@ -343,12 +347,14 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J7: the panel's Button3 opens the customer's full file in frmPatFile, filled, as an existing one.
+    ' J7: the panel's Button3 opens the customer's full file in frmPatFile, filled (also with no
+    ' middle initial), as an existing one.
     <Fact>
     Public Sub PanelOpensCustomerFile()
         Ui.Run(Sub()
                    Fresh()
                    Dim ann = Customer("Ann", "Lee", "0551", 0)
+                   Exec("update PATIENT_DETAILS set patient_mi=null")
                    Dim f = Pick(OpenForm())
                    f.Txtpatient.Text = "Lee"
                    ClickRow(f.grdpatient, 0)
