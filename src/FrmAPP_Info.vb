@@ -214,8 +214,9 @@ Partial Public Class FrmAPP_Info
                                         ' Options 2 compares only the day of the month, so any
                                         ' month and year match. For example, DateFrom on the 10th
                                         ' and DateTo on the 12th block the 10th to the 12th of
-                                        ' every month.
-                                        If DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day Then
+                                        ' every month; DateFrom on the 28th and DateTo on the 2nd
+                                        ' block the 28th to the 2nd of the next month.
+                                        If (DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day) Or (From_Date.Day > To_Date.Day And (DtPicker.Value.Day >= From_Date.Day Or DtPicker.Value.Day <= To_Date.Day)) Then
                                             MsgBox("This Provider Is In Holiday", MsgBoxStyle.Information, Clinic)
                                             cmbDoctor.SelectedIndex = 0
                                         Else
@@ -223,7 +224,7 @@ Partial Public Class FrmAPP_Info
                                         End If
 
                                     Case 3
-                                        If DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day Then
+                                        If (DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day) Or (From_Date.Day > To_Date.Day And (DtPicker.Value.Day >= From_Date.Day Or DtPicker.Value.Day <= To_Date.Day)) Then
                                             ' Options 3 also matches by day of the month. In
                                             ' DateFrom's year the date must also be on or after
                                             ' DateFrom. In any other year the day match alone is
