@@ -92,8 +92,8 @@ Partial Public Class FrmAPP_Info
         End If
 
         ' Comparing indexes assumes both time lists share one ascending order. The parsed times
-        ' are compared again below because the text can differ from the list.
-        If CmbFrom.SelectedIndex > CmbTo.SelectedIndex Then
+        ' are compared again below because the text can differ from the list, or be no time.
+        If CmbFrom.SelectedIndex > CmbTo.SelectedIndex Or Not IsDate(CmbFrom.Text) Or Not IsDate(CmbTo.Text) Then
             Tips.SetToolTip(CmbTo, "Please Select right From:To time")
             ErrProvider.SetError(CmbTo, "Please Select right From:To time")
             CmbFrom.Focus()
@@ -171,7 +171,7 @@ Partial Public Class FrmAPP_Info
         ' A Booked save is refused while the patient has a status-2 appointment that day starting
         ' at or after the chosen start.
         If CmbStatus.Text = "Booked" Then
-            Sql = "Select * from appointments where app_patientId = " & patientId & " and app_status = 2 and app_date_modified =#" & DtPicker.Value.ToShortDateString & "# and app_time_from >= #" & CDate(CmbFrom.Text) & "#"
+            Sql = "Select * from appointments where app_patientId = " & patientId & " and app_status = 2 and app_date_modified =#" & Format(DtPicker.Value, LocalFormat) & "# and app_time_from >= #" & CDate(CmbFrom.Text) & "#"
             cmd.CommandText = Sql
             Dr = cmd.ExecuteReader
             If Dr.HasRows Then
@@ -215,7 +215,7 @@ Partial Public Class FrmAPP_Info
 
 
         ' Status-3 appointments are left out and never block a slot.
-        Strsql = "Select * from appointments where app_patientId=" & PatId & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "Select * from appointments where app_patientId=" & PatId & " and app_status <> 3 and app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
 
 
         cmd.CommandText = Strsql
@@ -241,9 +241,9 @@ Partial Public Class FrmAPP_Info
                 T1(1) = StartT2
                 T1(2) = EndT2
 
-                ' Rejects when the new slot lies within an existing one, ends included. For
-                ' example, existing 10:00-11:00 against new 10:15-10:45.
-                If T1(0) >= T1(1) And T1(0) <= T1(2) And (T1(3) >= T1(1) And T1(3) <= T1(2)) Then
+                ' Rejects when the new slot overlaps an existing one. For example, existing
+                ' 10:00-11:00 against new 10:15-10:45 or 10:30-11:30; back-to-back slots pass.
+                If T1(0) < T1(2) And T1(3) > T1(1) Then
                     MsgBox("This Customer Has An Appointment with Another Provider,please select another time", MsgBoxStyle.Critical, Clinic)
 
                     Exit Sub
@@ -265,7 +265,7 @@ Partial Public Class FrmAPP_Info
             Dr.Close()
         End If
 
-        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor) & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor) & " and app_status <> 3 and app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
 
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
@@ -298,15 +298,15 @@ Partial Public Class FrmAPP_Info
                     Exit Sub
                 End If
                 ' Also rejects any existing slot that starts before the new end and starts at or
-                ' after the new start, or that ends at or after the new end. For example, existing
-                ' 10:30-12:00 against new 10:00-11:00. Back-to-back slots such as 10:00-10:30 and
-                ' 10:30-11:00 pass, because the first test is strict.
+                ' after the new start, or that ends after the new start. For example, existing
+                ' 10:30-12:00 or 09:30-10:30 against new 10:00-11:00. Back-to-back slots such as
+                ' 10:00-10:30 and 10:30-11:00 pass, because both tests are strict.
                 If T1(1) < T1(3) Then
                     If T1(1) >= T1(0) Then
                         MsgBox("This Provider Has An Appointment with Another Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                         Exit Sub
                     End If
-                    If T1(3) <= T1(2) Then
+                    If T1(0) < T1(2) Then
                         MsgBox("This Provider Has An Appointment with Another Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                         Exit Sub
                     End If

@@ -128,7 +128,7 @@ Partial Public Class FrmAPP_Info
             Exit Sub
         End If
         ErrProvider.Clear()
-        If CmbFrom.SelectedIndex > CmbTo.SelectedIndex Then
+        If CmbFrom.SelectedIndex > CmbTo.SelectedIndex Or Not IsDate(CmbFrom.Text) Or Not IsDate(CmbTo.Text) Then
             Tips.SetToolTip(CmbTo, "Please Select right From:To time")
             ErrProvider.SetError(CmbTo, "Please Select right From:To time")
             CmbFrom.Focus()
@@ -157,7 +157,7 @@ Partial Public Class FrmAPP_Info
         State()
         If Not Dr.IsClosed Then Dr.Close()
         Strsql = "Select * from appointments where app_patientId=" & PatId _
-        & " and appid <> " & AppID & " and app_date_modified >=#" & DtPicker.Value.ToShortDateString & "#"
+        & " and appid <> " & AppID & " and app_date_modified =#" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         Dim Duration(3) As Date
@@ -169,7 +169,7 @@ Partial Public Class FrmAPP_Info
                 OTTo = Format((Dr.Item("app_time_to")), "t")
                 Duration(1) = OTFrom
                 Duration(2) = OTTo
-                If (Duration(0) >= Duration(1) And Duration(0) <= Duration(2)) And (Duration(3) >= Duration(1) And Duration(3) <= Duration(2)) Then
+                If Duration(0) < Duration(2) And Duration(3) > Duration(1) Then
                     If ISEDIT Then
                         If OTFrom <> TXTFORM Then
                             MsgBox("This Customer Has An Appointment with Another Provider,please select another time", MsgBoxStyle.Critical, Clinic)
@@ -194,7 +194,7 @@ Partial Public Class FrmAPP_Info
         State()
         If Not Dr.IsClosed Then Dr.Close()
         Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor, -1) _
-       & " and app_status <> 3 and app_date_modified >= #" & DtPicker.Value.ToShortDateString _
+       & " and app_status <> 3 and app_date_modified = #" & Format(DtPicker.Value, LocalFormat) _
        & "# and appId <>" & AppID
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
@@ -208,7 +208,8 @@ Partial Public Class FrmAPP_Info
                 Duration(1) = OTFrom
                 Duration(2) = OTTo
                 If Duration(0) = Duration(1) And Duration(2) = Duration(3) Then
-                    Exit While
+                    MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
+                    Exit Sub
                 End If
 
                 If (Duration(0) >= Duration(1) And Duration(0) <= Duration(2)) And (Duration(3) >= Duration(1) And Duration(3) <= Duration(2)) Then
@@ -238,7 +239,7 @@ Partial Public Class FrmAPP_Info
                             End If
                         End If
                     End If
-                    If CDate(Duration(3)) <= CDate(Duration(2)) Then
+                    If CDate(Duration(0)) < CDate(Duration(2)) Then
                         If ISEDIT Then
                             If OTFrom <> TXTFORM Then
                                 MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
@@ -303,7 +304,7 @@ Partial Public Class FrmAPP_Info
             Exit Sub
         End If
 
-        If CmbFrom.SelectedIndex = 0 Then
+        If CmbFrom.SelectedIndex = 0 Or Not IsDate(CmbFrom.Text) Or Not IsDate(CmbTo.Text) Then
             Tips.SetToolTip(CmbFrom, "Please Select From Time")
             ErrProvider.SetError(CmbFrom, "Please Select From Time")
             CmbFrom.Focus()
@@ -342,7 +343,7 @@ Partial Public Class FrmAPP_Info
         State()
         If Not Dr.IsClosed Then Dr.Close()
         Strsql = "Select * from appointments where app_patientId=" & PatId _
-        & " and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        & " and app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         Dim Duration(3) As Date
@@ -355,7 +356,7 @@ Partial Public Class FrmAPP_Info
                 OTTo = Format((Dr.Item("app_time_to")), "t")
                 Duration(1) = OTFrom
                 Duration(2) = OTTo
-                If (Duration(0) >= Duration(1) And Duration(0) <= Duration(2)) And (Duration(3) >= Duration(1) And Duration(3) <= Duration(2)) Then
+                If Duration(0) < Duration(2) And Duration(3) > Duration(1) Then
                     MsgBox("This Customer Has An Appointment with Another Provider,please select another time", MsgBoxStyle.Critical, Clinic)
                     Exit Sub
                 End If

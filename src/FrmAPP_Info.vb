@@ -329,11 +329,11 @@ out:
 
         ' This count sizes the arrays filled from the next query, so both queries must keep the
         ' same WHERE clause.
-        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         ToTArray = cmd.ExecuteScalar
         If Dr.IsClosed = False Then Dr.Close()
-        Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         Dim ToArray, ActualTime As Date
         Dim Ids As Integer

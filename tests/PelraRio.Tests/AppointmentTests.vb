@@ -98,6 +98,21 @@ Public Class AppointmentTests
     End Function
 
     ''' <summary>
+    ''' A test body run under a day-first culture that writes two-digit years (07-01-30).
+    ''' </summary>
+    Private Shared Function DayFirst(ByVal body As Action) As Action
+        Return Sub()
+                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-BE")
+                   Try
+                       body()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
+               End Sub
+    End Function
+
+    ''' <summary>
     ''' Opens the list and the appointment from it, as the user does.
     ''' </summary>
     Private Shared Function OpenApp(ByVal id As Integer) As FrmAPP_Info
@@ -230,7 +245,8 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' CmdSave_Click stops at each missing or wrong field in turn, and a Cancelled status first.
+    ' CmdSave_Click stops at each missing or wrong field in turn (a typed time that is none
+    ' too), and a Cancelled status first.
     <Fact>
     Public Sub SaveRefusesIncompleteOrCancelled()
         Ui.Run(Sub()
@@ -251,16 +267,21 @@ Public Class AppointmentTests
                        Assert.Equal(errors(i), f.ErrProvider.GetError(fields(i)))
                        If i < 5 Then mend(i)()
                    Next
+                   Slots(f, "10:00", "10:30")
+                   f.CmbTo.Text = "1O:30"
+                   f.cmdSave.PerformClick()
+                   Assert.Equal("Please Select right From:To time", f.ErrProvider.GetError(f.CmbTo))
                    Assert.Equal(0, Count("appointments"))
                End Sub)
     End Sub
 
-    ' CmdSave_Click's clash rules: the customer's own overlapping appointment (either way round),
-    ' the provider's (new inside, old inside, old starting inside), booked while waiting; a
-    ' cancelled one never blocks, and back-to-back slots pass.
+    ' CmdSave_Click's clash rules: the customer's own overlapping appointment (inside, around,
+    ' partly), the provider's (new inside, old inside, old starting inside, old ending inside),
+    ' booked while waiting; a cancelled one never blocks, and back-to-back slots pass; also where
+    ' dates are written day first with two-digit years.
     <Fact>
     Public Sub SaveClashRules()
-        Ui.Run(Sub()
+        Ui.Run(DayFirst(Sub()
                    FreshPair()
                    App(ann, "10:00", "11:00")
                    App(ann, "09:00", "09:30", 2)
@@ -268,10 +289,12 @@ Public Class AppointmentTests
                    Dim f = OpenForm()
                    Dim tries = {New String() {"Lee", "10:00", "10:30", "This Customer Has An Appointment with Another Provider,please select another time"},
                                 New String() {"Lee", "09:30", "11:30", "This Customer Has An Appointment with Another Provider,please select another time"},
+                                New String() {"Lee", "10:30", "11:30", "This Customer Has An Appointment with Another Provider,please select another time"},
                                 New String() {"Lee", "09:00", "09:30", "This Customer is waiting now and cannot make a booked Appointment ,Try again later!"},
                                 New String() {"Moss", "10:00", "10:30", "This Provider Has An Appointment with Customer,please select another time"},
                                 New String() {"Moss", "09:30", "11:30", "This Provider Has An Appointment with Another Customer,please select another time"},
-                                New String() {"Moss", "09:30", "10:30", "This Provider Has An Appointment with Another Customer,please select another time"}}
+                                New String() {"Moss", "09:30", "10:30", "This Provider Has An Appointment with Another Customer,please select another time"},
+                                New String() {"Moss", "10:30", "11:30", "This Provider Has An Appointment with Another Customer,please select another time"}}
                    For Each t In tries
                        Boxes.Clear()
                        Fill(f, t(0), t(1), t(2))
@@ -286,7 +309,7 @@ Public Class AppointmentTests
                        Assert.Equal({"Data Saved Successfully!!!"}, Boxes)
                    Next
                    Assert.Equal(6, Count("appointments"))
-               End Sub)
+               End Sub))
     End Sub
 
     ' J5, J6: an unknown name opens the new-customer panel; its save registers the customer with
@@ -422,8 +445,9 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' CmdEdit_Click's clash rules: the customer's other appointment, the provider's (new inside,
-    ' old starting inside); back-to-back slots pass.
+    ' CmdEdit_Click's clash rules: the customer's other appointment (inside, partly), the
+    ' provider's (new inside, the same slot, old starting inside, old ending inside); back-to-back
+    ' slots and appointments on other days pass; a typed time that is none is refused.
     <Fact>
     Public Sub EditClashRules()
         Ui.Run(Sub()
@@ -431,10 +455,17 @@ Public Class AppointmentTests
                    Customer("Ray", "Moss", "0552")
                    App(ann, "11:00", "12:00")
                    App(ray, "15:00", "16:00")
+                   App(ann, "16:00", "16:30", 1, 7)
                    Dim f = OpenApp(id)
+                   f.CmbTo.Text = "1O:30"
+                   f.cmdEdit.PerformClick()
+                   Assert.Equal("Please Select right From:To time", f.ErrProvider.GetError(f.CmbTo))
                    Dim tries = {New String() {"11:00", "11:30", "This Customer Has An Appointment with Another Provider,please select another time"},
+                                New String() {"11:30", "12:30", "This Customer Has An Appointment with Another Provider,please select another time"},
                                 New String() {"15:00", "15:30", "This Provider Has An Appointment with Customer,please select another time"},
-                                New String() {"14:30", "15:30", "This Provider Has An Appointment with Customer,please select another time"}}
+                                New String() {"15:00", "16:00", "This Provider Has An Appointment with Customer,please select another time"},
+                                New String() {"14:30", "15:30", "This Provider Has An Appointment with Customer,please select another time"},
+                                New String() {"15:30", "16:30", "This Provider Has An Appointment with Customer,please select another time"}}
                    For Each t In tries
                        Boxes.Clear()
                        Slots(f, t(0), t(1))
@@ -463,10 +494,11 @@ Public Class AppointmentTests
     End Sub
 
     ' CmdFollow_Click refuses an earlier day, the appointment's own slot, and the customer's
-    ' overlapping appointment.
+    ' overlapping appointment (inside, partly) and a typed time that is none, also where dates
+    ' are written day first with two-digit years.
     <Fact>
     Public Sub FollowUpRules()
-        Ui.Run(Sub()
+        Ui.Run(DayFirst(Sub()
                    Dim id = FreshBooked()
                    App(ann, "11:00", "12:00", 1, 7)
                    Dim f = OpenApp(id)
@@ -479,10 +511,16 @@ Public Class AppointmentTests
                    f.DtPicker.Value = Day.AddDays(7)
                    Slots(f, "11:00", "11:30")
                    f.CmdFollow.PerformClick()
+                   Slots(f, "11:30", "12:30")
+                   f.CmdFollow.PerformClick()
                    Assert.Equal({"Con not make follow up for previous date", "This Provider already has an appointment at this time!!,please select another time",
+                                 "This Customer Has An Appointment with Another Provider,please select another time",
                                  "This Customer Has An Appointment with Another Provider,please select another time"}, Boxes)
+                   f.CmbTo.Text = "1O:30"
+                   f.CmdFollow.PerformClick()
+                   Assert.Equal("Please Select From Time", f.ErrProvider.GetError(f.CmbFrom))
                    Assert.Equal(2, Count("appointments"))
-               End Sub)
+               End Sub))
     End Sub
 
     ' J11: the invoice opens inside Main with the customer and provider filled and locked; a
