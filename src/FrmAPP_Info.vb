@@ -112,7 +112,7 @@ Partial Public Class FrmAPP_Info
                 frmDoctorStuff.Show()
             Else
                 State()
-                If Dr.IsClosed Then Dr.Close()
+                If Not Dr.IsClosed Then Dr.Close()
 
                 '=======Check Provider Day Off
                 Strsql = "select * from employees where empid=" & DocID
@@ -154,6 +154,7 @@ Partial Public Class FrmAPP_Info
                                 ' changes. Exit Sub stops the rest of this run.
                                 cmbDoctor.SelectedIndex = 0
                                 Me.Cursor = Cursors.Default
+                                Dr.Close()
                                 Exit Sub
                             End If
                         Catch ex As Exception
@@ -171,7 +172,7 @@ Partial Public Class FrmAPP_Info
                 State()
 
                 '=========Check Provider Holiday Day Off
-                If Dr.IsClosed Then Dr.Close()
+                If Not Dr.IsClosed Then Dr.Close()
                 Strsql = "select * from Holidays "
                 cmd.CommandText = Strsql
                 Dim Options As Byte
@@ -213,8 +214,9 @@ Partial Public Class FrmAPP_Info
                                         ' Options 2 compares only the day of the month, so any
                                         ' month and year match. For example, DateFrom on the 10th
                                         ' and DateTo on the 12th block the 10th to the 12th of
-                                        ' every month.
-                                        If DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day Then
+                                        ' every month; DateFrom on the 28th and DateTo on the 2nd
+                                        ' block the 28th to the 2nd of the next month.
+                                        If (DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day) Or (From_Date.Day > To_Date.Day And (DtPicker.Value.Day >= From_Date.Day Or DtPicker.Value.Day <= To_Date.Day)) Then
                                             MsgBox("This Provider Is In Holiday", MsgBoxStyle.Information, Clinic)
                                             cmbDoctor.SelectedIndex = 0
                                         Else
@@ -222,7 +224,7 @@ Partial Public Class FrmAPP_Info
                                         End If
 
                                     Case 3
-                                        If DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day Then
+                                        If (DtPicker.Value.Day >= From_Date.Day And DtPicker.Value.Day <= To_Date.Day) Or (From_Date.Day > To_Date.Day And (DtPicker.Value.Day >= From_Date.Day Or DtPicker.Value.Day <= To_Date.Day)) Then
                                             ' Options 3 also matches by day of the month. In
                                             ' DateFrom's year the date must also be on or after
                                             ' DateFrom. In any other year the day match alone is
@@ -283,7 +285,7 @@ out:
 
         ' When the provider row is missing, this returns before CmbFrom and CmbTo are cleared, so
         ' they keep their previous lists.
-        If Not Dr.HasRows Then Exit Sub
+        If Not Dr.HasRows Then Dr.Close() : Exit Sub
 
         StartWorkTime = Format(Dr.Item("emp_starttime"), "HH:mm")
         CloseWorkTime = Format(Dr.Item("emp_closetime"), "HH:mm")
@@ -327,11 +329,11 @@ out:
 
         ' This count sizes the arrays filled from the next query, so both queries must keep the
         ' same WHERE clause.
-        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         ToTArray = cmd.ExecuteScalar
         If Dr.IsClosed = False Then Dr.Close()
-        Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         Dim ToArray, ActualTime As Date
         Dim Ids As Integer
