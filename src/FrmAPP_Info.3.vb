@@ -195,9 +195,9 @@ Partial Public Class FrmAPP_Info
             cmd.Parameters.Clear()
 
             Try
-                ' The new id is taken as the highest patientId, so this relies on the insert above
-                ' being the latest row. If the query fails, it falls back to 1.
-                Strsql = "Select Max(patientId) from PATIENT_DETAILS"
+                ' The new id is the one this connection's insert above just gave. If the query
+                ' fails, it falls back to 1.
+                Strsql = "Select @@IDENTITY"
                 cmd.CommandText = Strsql
                 PatId = cmd.ExecuteScalar()
             Catch ex As Exception

@@ -108,9 +108,8 @@ Partial Public Class FrmAPP_Info
         cmd.Parameters.AddWithValue("@regno", PatientFileNumber)
         cmd.ExecuteNonQuery() 'Execute query
         cmd.Parameters.Clear()
-        ' The new patient's id is taken as the largest patientId. This relies on the row just
-        ' inserted having the highest id.
-        Sql = "Select Max(patientId) from PATIENT_DETAILS"
+        ' The new patient's id is the one this connection's insert just gave.
+        Sql = "Select @@IDENTITY"
         cmd.CommandText = Sql
         patientId = cmd.ExecuteScalar()
         ' Links the new patient to the same default disease 28 written to patient_disease.

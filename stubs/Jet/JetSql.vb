@@ -10,7 +10,7 @@ Friend Module JetSql
     ''' <summary>
     ''' Translates one Access SQL statement to MariaDB. Quoted literals are kept, except that their
     ''' backslashes are doubled. The ? and @name markers become MarkerName(1), MarkerName(2), ...
-    ''' in the order they stand.
+    ''' in the order they stand; @@names (@@IDENTITY) are the server's own and stay.
     ''' </summary>
     Friend Function Translate(sql As String) As String
         Dim t = Tokens(sql)
@@ -27,7 +27,7 @@ Friend Module JetSql
                 t(i) = s.Replace("\", "\\")
             ElseIf s.StartsWith("#") Then
                 t(i) = DateLiteral(s.Trim("#"c).Trim())
-            ElseIf s = "?" OrElse s.StartsWith("@") Then
+            ElseIf s = "?" OrElse (s.StartsWith("@") AndAlso Not s.StartsWith("@@")) Then
                 markers += 1
                 t(i) = MarkerName(markers)
             ElseIf u = "IIF" AndAlso nxt = "(" Then
@@ -49,7 +49,7 @@ Friend Module JetSql
     End Function
 
     ' Splits SQL into tokens: runs of blanks, quoted literals, #date# literals, names (with their
-    ' dots), @names, and single other characters.
+    ' dots), @names and @@names, and single other characters.
     Private Function Tokens(sql As String) As List(Of String)
         Dim t As New List(Of String)
         Dim i = 0
@@ -71,6 +71,7 @@ Friend Module JetSql
                     j += 1
                 End While
             ElseIf IsNameChar(c) OrElse c = "@"c Then
+                If c = "@"c AndAlso j < sql.Length AndAlso sql(j) = "@"c Then j += 1
                 While j < sql.Length AndAlso (IsNameChar(sql(j)) OrElse sql(j) = "."c)
                     j += 1
                 End While
