@@ -174,57 +174,57 @@ Partial Public Class frmPatMedical
         ' on empty or non-numeric text.
         If Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 1 Then
             If wCond = "" Then
-                wCond = "rx_weight=" & CDbl(txtsevalue.Text)
+                wCond = "rx_weight=" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_weight=" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_weight=" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 2 Then
             If wCond = "" Then
-                wCond = "rx_weight >" & CDbl(txtsevalue.Text)
+                wCond = "rx_weight >" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_weight >" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_weight >" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 3 Then
             If wCond = "" Then
-                wCond = "rx_weight <" & CDbl(txtsevalue.Text)
+                wCond = "rx_weight <" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_weight <" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_weight <" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 1 Then
             If wCond = "" Then
-                wCond = "rx_height=" & CDbl(txtsevalue.Text)
+                wCond = "rx_height=" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_height=" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_height=" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 2 Then
             If wCond = "" Then
-                wCond = "rx_height >" & CDbl(txtsevalue.Text)
+                wCond = "rx_height >" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_height >" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_height >" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 3 Then
             If wCond = "" Then
-                wCond = "rx_height <" & CDbl(txtsevalue.Text)
+                wCond = "rx_height <" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_height <" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_height <" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 1 Then
             If wCond = "" Then
-                wCond = "rx_pulse=" & CDbl(txtsevalue.Text)
+                wCond = "rx_pulse=" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_pulse=" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_pulse=" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 2 Then
             If wCond = "" Then
-                wCond = "rx_pulse >" & CDbl(txtsevalue.Text)
+                wCond = "rx_pulse >" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_pulse >" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_pulse >" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 3 Then
             If wCond = "" Then
-                wCond = "rx_pulse <" & CDbl(txtsevalue.Text)
+                wCond = "rx_pulse <" & Str(CDbl(txtsevalue.Text))
             Else
-                wCond = wCond & " and rx_pulse <" & CDbl(txtsevalue.Text)
+                wCond = wCond & " and rx_pulse <" & Str(CDbl(txtsevalue.Text))
             End If
         ElseIf Cmbvitals.SelectedIndex = 4 Then
             If wCond = "" Then
@@ -380,7 +380,7 @@ Partial Public Class frmPatMedical
             .Columns(18).HeaderCell.Value = "Diagnosis"
             .Columns(19).HeaderCell.Value = "Prescription"
             .Columns(20).Visible = False
-            .Columns(21).HeaderCell.Value = "Blood Class"
+            .Columns(21).HeaderCell.Value = "Treatment"
 
         End With
     End Sub

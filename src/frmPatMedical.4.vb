@@ -36,14 +36,14 @@ Partial Public Class frmPatMedical
 
                 CL_DateFormat(dtpDate)
                 ApplyFormat(dtpDate)
-                txtWeight.Text = .Rows(rowIndex).Cells(6).Value.ToString()
-                txtheight.Text = .Rows(rowIndex).Cells(7).Value.ToString()
-                txtPulse.Text = .Rows(rowIndex).Cells(8).Value.ToString()
-                txtRespiration.Text = .Rows(rowIndex).Cells(9).Value.ToString()
-                txtBPSys.Text = .Rows(rowIndex).Cells(10).Value.ToString()
-                txtBPDias.Text = .Rows(rowIndex).Cells(11).Value.ToString()
-                txtTemp.Text = .Rows(rowIndex).Cells(12).Value.ToString()
-                tempChk = .Rows(rowIndex).Cells(13).Value.ToString()
+                txtWeight.Text = Convert.ToString(.Rows(rowIndex).Cells(6).Value, Globalization.CultureInfo.InvariantCulture)
+                txtheight.Text = Convert.ToString(.Rows(rowIndex).Cells(7).Value, Globalization.CultureInfo.InvariantCulture)
+                txtPulse.Text = Convert.ToString(.Rows(rowIndex).Cells(8).Value, Globalization.CultureInfo.InvariantCulture)
+                txtRespiration.Text = Convert.ToString(.Rows(rowIndex).Cells(9).Value, Globalization.CultureInfo.InvariantCulture)
+                txtBPSys.Text = Convert.ToString(.Rows(rowIndex).Cells(10).Value, Globalization.CultureInfo.InvariantCulture)
+                txtBPDias.Text = Convert.ToString(.Rows(rowIndex).Cells(11).Value, Globalization.CultureInfo.InvariantCulture)
+                txtTemp.Text = Convert.ToString(.Rows(rowIndex).Cells(12).Value, Globalization.CultureInfo.InvariantCulture)
+                tempChk = Val(.Rows(rowIndex).Cells(13).Value.ToString())
                 If tempChk = 0 Then
                     rbC.Checked = True
                 Else
@@ -57,7 +57,7 @@ Partial Public Class frmPatMedical
                 txtPrescri.Text = .Rows(rowIndex).Cells(19).Value.ToString()
                 ' Cell 20 holds the value saved from codeType. 0 checks rbK and anything else
                 ' checks rbP, the same mapping that save and edit write.
-                codeType = .Rows(rowIndex).Cells(20).Value.ToString()
+                codeType = Val(.Rows(rowIndex).Cells(20).Value.ToString())
                 If codeType = 0 Then
                     rbK.Checked = True
                 Else
@@ -65,7 +65,7 @@ Partial Public Class frmPatMedical
                 End If
                 ' Cell 24 holds rx_hieghtchk. 0 checks RDcm and anything else RDft. Cell 17 is
                 ' skipped.
-                chk = .Rows(rowIndex).Cells(24).Value.ToString()
+                chk = Val(.Rows(rowIndex).Cells(24).Value.ToString())
                 If chk = 0 Then
                     RDcm.Checked = True
                 Else
@@ -171,40 +171,40 @@ Partial Public Class frmPatMedical
         Dim diastolic, temperator As Double
         Dim tempChk, weightChk, heightChk As String
         Dim codeType As String
-        ' An empty box is stored as 0. Non-empty text must convert to Double, so text such as
-        ' "12a" raises an exception here.
+        ' An empty box is stored as 0. Val reads the point that IsNumber keeps as the decimal mark,
+        ' whatever the machine's culture.
         If Trim(txtWeight.Text) = "" Then
             weight = 0
-        Else : weight = Trim(txtWeight.Text)
+        Else : weight = Val(txtWeight.Text)
         End If
         If Trim(txtheight.Text) = "" Then
             height = 0
-        Else : height = Trim(txtheight.Text)
+        Else : height = Val(txtheight.Text)
         End If
 
         If Trim(txtPulse.Text) = "" Then
             pulse = 0
-        Else : pulse = Trim(txtPulse.Text)
+        Else : pulse = Val(txtPulse.Text)
         End If
 
         If Trim(txtRespiration.Text) = "" Then
             respiration = 0
-        Else : respiration = Trim(txtRespiration.Text)
+        Else : respiration = Val(txtRespiration.Text)
         End If
 
         If Trim(txtBPSys.Text) = "" Then
             systolic = 0
-        Else : systolic = Trim(txtBPSys.Text)
+        Else : systolic = Val(txtBPSys.Text)
         End If
 
         If Trim(txtBPDias.Text) = "" Then
             diastolic = 0
-        Else : diastolic = Trim(txtBPDias.Text)
+        Else : diastolic = Val(txtBPDias.Text)
         End If
 
         If Trim(txtTemp.Text) = "" Then
             temperator = 0
-        Else : temperator = Trim(txtTemp.Text)
+        Else : temperator = Val(txtTemp.Text)
 
         End If
 
@@ -227,7 +227,7 @@ Partial Public Class frmPatMedical
         ' OLE DB ignores parameter names and binds each ? by position, so the six parameters above
         ' must stay in the order of the ?s here: complaints, tests, results, diagnosis, pres, then
         ' treate after codeType.
-        cmd.CommandText = "insert into rx(rx_patient,rx_doctor,rx_visited_date,rx_weight,rx_height,rx_pulse,rx_respiration,rx_systolic,rx_diastolic,rx_temperator,rx_tempchk,rx_complaints,rx_tests,rx_results,rx_diagnosistxt,rx_pres,rx_weightch,Treate,rx_hieghtchk)values('" & GetItemData(cmbPatient) & "','" & GetItemData(cmbDoctor) & "','" & Format(dtpDate.Value, LocalFormat) & "'," & weight & "," & height & "," & pulse & "," & respiration & "," & systolic & "," & diastolic & "," & temperator & "," & tempChk & ",?,?,?,?,?," & codeType & ",?," & heightChk & ")"
+        cmd.CommandText = "insert into rx(rx_patient,rx_doctor,rx_visited_date,rx_weight,rx_height,rx_pulse,rx_respiration,rx_systolic,rx_diastolic,rx_temperator,rx_tempchk,rx_complaints,rx_tests,rx_results,rx_diagnosistxt,rx_pres,rx_weightch,Treate,rx_hieghtchk)values('" & GetItemData(cmbPatient) & "','" & GetItemData(cmbDoctor) & "','" & Format(dtpDate.Value, LocalFormat) & "'," & Str(weight) & "," & Str(height) & "," & Str(pulse) & "," & Str(respiration) & "," & Str(systolic) & "," & Str(diastolic) & "," & Str(temperator) & "," & tempChk & ",?,?,?,?,?," & codeType & ",?," & heightChk & ")"
         cmd.ExecuteNonQuery()
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("@blood", txtblood.Text)
@@ -406,15 +406,14 @@ Partial Public Class frmPatMedical
 
             State()
             cmd.Parameters.Clear()
-            ' Unlike save, the vital signs are sent as trimmed text, so an empty box is passed as
-            ' an empty string rather than 0.
-            cmd.Parameters.AddWithValue("@weight", Trim(txtWeight.Text))
-            cmd.Parameters.AddWithValue("@height", Trim(txtheight.Text))
-            cmd.Parameters.AddWithValue("@pulse", Trim(txtPulse.Text))
-            cmd.Parameters.AddWithValue("@respiration", Trim(txtRespiration.Text))
-            cmd.Parameters.AddWithValue("@systolic", Trim(txtBPSys.Text))
-            cmd.Parameters.AddWithValue("@diastolic", Trim(txtBPDias.Text))
-            cmd.Parameters.AddWithValue("@temperator", Trim(txtTemp.Text))
+            ' As in save, the vital signs are sent as numbers, an empty box as 0.
+            cmd.Parameters.AddWithValue("@weight", Val(txtWeight.Text))
+            cmd.Parameters.AddWithValue("@height", Val(txtheight.Text))
+            cmd.Parameters.AddWithValue("@pulse", Val(txtPulse.Text))
+            cmd.Parameters.AddWithValue("@respiration", Val(txtRespiration.Text))
+            cmd.Parameters.AddWithValue("@systolic", Val(txtBPSys.Text))
+            cmd.Parameters.AddWithValue("@diastolic", Val(txtBPDias.Text))
+            cmd.Parameters.AddWithValue("@temperator", Val(txtTemp.Text))
             cmd.Parameters.AddWithValue("@complaints", Trim(txtCompla.Text))
             cmd.Parameters.AddWithValue("@tests", Trim(txtTest.Text))
             cmd.Parameters.AddWithValue("@results", Trim(txtResults.Text))

@@ -33,16 +33,15 @@ Partial Public Class frmPatMedical
                 SelectCombo(cmbDoctor, Val(IIf(IsDBNull(.Rows(i).Cells(4).Value), 0, .Rows(i).Cells(4).Value)), "")
 
                 dtpDate.Value = .Rows(i).Cells(5).Value.ToString()
-                txtWeight.Text = .Rows(i).Cells(6).Value.ToString()
-                txtheight.Text = .Rows(i).Cells(7).Value.ToString()
-                txtPulse.Text = .Rows(i).Cells(8).Value.ToString()
-                txtRespiration.Text = .Rows(i).Cells(9).Value.ToString()
-                txtBPSys.Text = .Rows(i).Cells(10).Value.ToString()
-                txtBPDias.Text = .Rows(i).Cells(11).Value.ToString()
-                txtTemp.Text = .Rows(i).Cells(12).Value.ToString()
-                ' The cell text is converted to Integer implicitly, so non-numeric text throws
-                ' here. Any non-zero value checks rbF, not only 1.
-                wtype = .Rows(i).Cells(13).Value.ToString()
+                txtWeight.Text = Convert.ToString(.Rows(i).Cells(6).Value, Globalization.CultureInfo.InvariantCulture)
+                txtheight.Text = Convert.ToString(.Rows(i).Cells(7).Value, Globalization.CultureInfo.InvariantCulture)
+                txtPulse.Text = Convert.ToString(.Rows(i).Cells(8).Value, Globalization.CultureInfo.InvariantCulture)
+                txtRespiration.Text = Convert.ToString(.Rows(i).Cells(9).Value, Globalization.CultureInfo.InvariantCulture)
+                txtBPSys.Text = Convert.ToString(.Rows(i).Cells(10).Value, Globalization.CultureInfo.InvariantCulture)
+                txtBPDias.Text = Convert.ToString(.Rows(i).Cells(11).Value, Globalization.CultureInfo.InvariantCulture)
+                txtTemp.Text = Convert.ToString(.Rows(i).Cells(12).Value, Globalization.CultureInfo.InvariantCulture)
+                ' Val reads an empty (null) cell as 0. Any non-zero value checks rbF, not only 1.
+                wtype = Val(.Rows(i).Cells(13).Value.ToString())
 
                 If wtype = 0 Then
                     rbC.Checked = True
@@ -55,7 +54,7 @@ Partial Public Class frmPatMedical
                 txtResults.Text = .Rows(i).Cells(16).Value.ToString()
                 txtDignosis.Text = .Rows(i).Cells(18).Value.ToString()
                 txtPrescri.Text = .Rows(i).Cells(19).Value.ToString()
-                wpres = .Rows(i).Cells(20).Value.ToString()
+                wpres = Val(.Rows(i).Cells(20).Value.ToString())
 
                 If wpres = 0 Then
                     rbK.Checked = True
@@ -63,7 +62,7 @@ Partial Public Class frmPatMedical
                 Else : rbP.Checked = True
                 End If
                 Dim wtem As Integer
-                wtem = .Rows(i).Cells(22).Value
+                wtem = Val(.Rows(i).Cells(22).Value.ToString())
                 If wtem = 0 Then
                     RDcm.Checked = True
                 Else : RDft.Checked = True

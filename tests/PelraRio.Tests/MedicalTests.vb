@@ -63,6 +63,17 @@ Public Class MedicalTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' Runs the action on a machine whose culture is the name (day-first dates, comma decimals for de-DE).
+    Private Shared Sub InCulture(ByVal name As String, ByVal action As Action)
+        Dim before = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+            action()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = before
+        End Try
+    End Sub
+
     Private Shared Function Report() As String
         Assert.True(Forms.frmReport.Visible)
         Report = Forms.frmReport.rptViewer.Text
@@ -145,7 +156,7 @@ Public Class MedicalTests
                    Try
                        MoSch.Access_PatMedical = True
                        FillVisit(f)
-                       f.cmdSave.PerformClick()
+                       InCulture("de-DE", AddressOf f.cmdSave.PerformClick)
                    Finally
                        MoSch.Access_PatMedical = False
                    End Try
@@ -170,23 +181,30 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J32 with the module allowed: a customer's only visit is updated at once, blood class too.
+    ' J32 with the module allowed: a customer's only visit is updated at once, blood class too, on a comma-decimal machine.
     <Fact>
     Public Sub EditUpdatesVisitAndBlood()
         Ui.Run(Sub()
-                   Dim f = OpenAt(2)
-                   Assert.Equal("90", f.txtWeight.Text)
-                   Assert.Equal("O-", f.txtblood.Text)
-                   f.txtWeight.Text = "95.5"
-                   f.txtblood.Text = "AB-"
+                   Dim f = ThreeVisits()
+                   Exec("update RX set rx_height=180.5 where rx_patient=2")
                    Try
                        MoSch.Access_PatMedical = True
-                       f.cmdEdit.PerformClick()
+                       InCulture("de-DE", Sub()
+                                              f.gridView()
+                                              ClickRow(f.gridPatMed, RowOf(f.gridPatMed, "rx_patient", 2))
+                                              Assert.Equal("90", f.txtWeight.Text)
+                                              Assert.Equal("180.5", f.txtheight.Text)
+                                              Assert.Equal("O-", f.txtblood.Text)
+                                              f.txtWeight.Text = "95.5"
+                                              f.txtblood.Text = "AB-"
+                                              f.cmdEdit.PerformClick()
+                                          End Sub)
                    Finally
                        MoSch.Access_PatMedical = False
                    End Try
                    Assert.Equal({msgSuccess}, Ui.Boxes.ToArray)
                    Assert.Equal(95.5, CDbl(Scalar("select rx_weight from RX where rx_patient=2")))
+                   Assert.Equal(180.5, CDbl(Scalar("select rx_height from RX where rx_patient=2")))
                    Assert.Equal("COLD", Scalar("select rx_complaints from RX where rx_patient=2"))
                    Assert.Equal("AB-", Scalar("select patient_Blood from PATIENT_DETAILS where patientId=2"))
                    f.Close()
@@ -194,19 +212,26 @@ Public Class MedicalTests
     End Sub
 
     ' J32 rule: with several visits the first Edit only lists them; the visit picked there is the one updated.
+    ' Ann's visits have no temperature unit; the older one is in feet, with a treatment.
     <Fact>
     Public Sub EditOfSeveralVisitsGoesThroughHistory()
         Ui.Run(Sub()
-                   Dim f = OpenAt(1)
+                   Dim f = ThreeVisits()
+                   Exec("update RX set rx_tempchk=null where rx_patient=1")
+                   Exec("update RX set rx_hieghtchk=1, Treate='XRAY' where rx_weight=70")
+                   f.gridView()
+                   ClickRow(f.gridPatMed, RowOf(f.gridPatMed, "rx_patient", 1))
                    Try
                        MoSch.Access_PatMedical = True
                        f.cmdEdit.PerformClick()
                        Assert.True(f.gridViewVis.Visible)
                        Assert.False(f.gridPatMed.Visible)
                        Assert.Equal(2, CType(f.gridViewVis.DataSource, DataTable).Rows.Count)
+                       Assert.Equal("Treatment", f.gridViewVis.Columns("Treate").HeaderText)
                        Assert.Equal(0, CInt(Scalar("select count(*) from RX where rx_weight not in (70,80,90)")))
                        ClickRow(f.gridViewVis, RowOf(f.gridViewVis, "rx_weight", 70))
                        Assert.Equal("COUGH", f.txtCompla.Text)
+                       Assert.True(f.RDft.Checked)
                        f.txtWeight.Text = "72"
                        f.cmdEdit.PerformClick()
                    Finally
@@ -280,6 +305,10 @@ Public Class MedicalTests
                        Next
                    Next
                    Assert.Equal({"80", "90", "", "80", "90", "", "80", "90", ""}, found.ToArray)
+                   f.Cmbvitals.SelectedIndex = 1
+                   f.cmblogical.SelectedIndex = 2
+                   f.txtsevalue.Text = "75,5"
+                   InCulture("de-DE", Sub() Assert.Equal("80,90", Search(f)))
                    f.Cmbvitals.SelectedIndex = 1
                    f.cmblogical.SelectedIndex = 0
                    f.cmdSearch.PerformClick()
