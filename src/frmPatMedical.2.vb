@@ -94,14 +94,15 @@ Partial Public Class frmPatMedical
             ' CInt throws if the selected item's code is not numeric.
             patientID = CInt(GetItemData(cmbPatient, -1))
             Sql = "SELECT Max(Invoices.inv_id) AS MaxOfinv_id, inv_treatments.inv_treatid, Treatments.treat_name, Invoices.inv_patientid, inv_treatments.inv_qty FROM (inv_treatments INNER JOIN Invoices ON inv_treatments.inv_id = Invoices.inv_id) INNER JOIN Treatments ON inv_treatments.inv_treatid = Treatments.treatId "
-            ' Only invoices dated today count. The date literal comes from ToShortDateString, so
-            ' the query text follows the current culture's short date format.
-            Sql = Sql & " where Invoices.inv_patientid = " & patientID & " and invoices.inv_date=#" & Date.Today.ToShortDateString & "#"
+            ' Only invoices dated today count; the date goes as a parameter, whatever the culture.
+            Sql = Sql & " where Invoices.inv_patientid = " & patientID & " and invoices.inv_date=?"
             ' Grouping also by inv_qty means the same treatment invoiced today with two different
             ' quantities appears twice in the list.
             Sql = Sql & " GROUP BY inv_treatments.inv_treatid, Treatments.treat_name, Invoices.inv_patientid, inv_treatments.inv_qty"
 
             cmd.CommandText = Sql
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@date", Date.Today)
 
             State()
             ' Dr is one shared reader on the command's connection, and MySQL Connector/NET allows
@@ -122,6 +123,7 @@ Partial Public Class frmPatMedical
                 End If
             Loop
             Dr.Close()
+            cmd.Parameters.Clear()
 
 
             '''''''''''''''''''' Prescription'''''''''''''''''' 
@@ -156,8 +158,8 @@ Partial Public Class frmPatMedical
                     Dr.Close()
                 End If
                 Dr = cmd.ExecuteReader
-                ' If several rows match, the last one wins. If none match, txtblood keeps the
-                ' previous patient's text.
+                ' If several rows match, the last one wins. If none match, txtblood is left empty.
+                txtblood.Text = ""
                 Do While Dr.Read
                     txtblood.Text = (IIf((IsDBNull(Dr("Patient_Blood"))), " ", Dr("Patient_Blood")))
                 Loop

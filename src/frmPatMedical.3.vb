@@ -114,15 +114,15 @@ Partial Public Class frmPatMedical
         Dr = cmd.ExecuteReader
         While Dr.Read
         End While
+        Dr.Close()
         ad.SelectCommand = cmd
         ad.Fill(ds, "RX")
         gridPatMed.DataSource = ds.Tables("RX")
         With gridPatMed
-            .Columns(1).HeaderCell.Value = "Customer"
-            .Columns(2).HeaderCell.Value = "Provider"
-            .Columns(3).Visible = False
-            .Columns(4).Visible = False
-            .Columns(5).Visible = False
+            .Columns(0).HeaderCell.Value = "Customer"
+            .Columns(1).HeaderCell.Value = "Date"
+            .Columns(2).HeaderCell.Value = "Visits"
+            .Columns(3).HeaderCell.Value = "Provider"
         End With
     End Sub
 

@@ -425,7 +425,7 @@ Partial Public Class frmPatMedical
 
         End If
 
-        Sql = "Insert Into ICD9 (code,description,valid) values('" & Replace(txtdcode.Text, "'", "''") & "    ','" & Replace(txtdisg.Text, "'", "''") & "','Y')"
+        Sql = "Insert Into ICD9 (code,description,valid) values('" & Replace(txtdcode.Text, "'", "''") & "','" & Replace(txtdisg.Text, "'", "''") & "','Y')"
         cmd.CommandText = Sql
         cmd.ExecuteNonQuery()
         MsgBox(msgSuccess, MsgBoxStyle.Information, Clinic)
@@ -578,7 +578,7 @@ Partial Public Class frmPatMedical
 
         End If
 
-        Sql = "Insert Into ICD9 (code,description,valid) values('" & Replace(txtdcode.Text, "'", "''") & "    ','" & Replace(txtdisg.Text, "'", "''") & "','Y')"
+        Sql = "Insert Into ICD9 (code,description,valid) values('" & Replace(txtdcode.Text, "'", "''") & "','" & Replace(txtdisg.Text, "'", "''") & "','Y')"
         cmd.CommandText = Sql
         cmd.ExecuteNonQuery()
         MsgBox(msgSuccess, MsgBoxStyle.Information, Clinic)
