@@ -11,8 +11,8 @@ Partial Public Class frmPatMedical
     ''' <summary>
     ''' Copies the clicked visit into the editing controls. The cell indexes depend on the column
     ''' order of the visit query: 0 rxId, 3 rx_patient, 4 rx_doctor, 5 visit date, 6 to 12 vitals,
-    ''' 13 rx_tempchk, 14 to 16 complaints, tests and results, 18 diagnosis text, 19 prescription.
-    ''' Reordering the SELECT moves every field.
+    ''' 13 rx_tempchk, 14 to 16 complaints, tests and results, 18 diagnosis text, 19 prescription,
+    ''' 21 treatment. Reordering the SELECT moves every field.
     ''' </summary>
     Private Sub gridViewVis_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridViewVis.CellClick
 
@@ -54,6 +54,7 @@ Partial Public Class frmPatMedical
                 txtResults.Text = .Rows(i).Cells(16).Value.ToString()
                 txtDignosis.Text = .Rows(i).Cells(18).Value.ToString()
                 txtPrescri.Text = .Rows(i).Cells(19).Value.ToString()
+                txttreate.Text = .Rows(i).Cells(21).Value.ToString()
                 wpres = Val(.Rows(i).Cells(20).Value.ToString())
 
                 If wpres = 0 Then

@@ -231,6 +231,7 @@ Public Class MedicalTests
                        Assert.Equal(0, CInt(Scalar("select count(*) from RX where rx_weight not in (70,80,90)")))
                        ClickRow(f.gridViewVis, RowOf(f.gridViewVis, "rx_weight", 70))
                        Assert.Equal("COUGH", f.txtCompla.Text)
+                       Assert.Equal("XRAY", f.txttreate.Text)
                        Assert.True(f.RDft.Checked)
                        f.txtWeight.Text = "72"
                        f.cmdEdit.PerformClick()
