@@ -53,8 +53,10 @@ Partial Public Class frmPatFile
                     txtoccupation.Text = ""
                 End If
                 imageCell = .Rows(i).Cells(32).Value.ToString
-                ' These two default photos are stored as relative paths, so they are made absolute
-                ' against the application folder before loading.
+                ' These two shared default photos are stored as relative paths, so they are made
+                ' absolute against the application folder before loading; they are saved again as
+                ' stored, and imageCell then holds the no-photo marker, so deleting the customer or
+                ' clearing the photo leaves them.
                 If imageCell = "Images\PatPhoto\man-face-1.jpg" Or imageCell = "Images\PatPhoto\woman_Face-1.jpg" Then
                     imageCell = AppDomain.CurrentDomain.BaseDirectory + "\" + imageCell
                 End If
@@ -64,7 +66,8 @@ Partial Public Class frmPatFile
                 If imageCell = "0" Then
                     pbPatient.ImageLocation = ""
                 End If
-                ImagePath = imageCell
+                ImagePath = .Rows(i).Cells(32).Value.ToString
+                If ImagePath <> imageCell Then imageCell = "0"
                 'add Patient disease to clbDisease
                 Dim intC As Object
 

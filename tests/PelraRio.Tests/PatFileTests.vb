@@ -290,13 +290,18 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J20: Delete removes the customer with the appointments, visits, photos, dispensing and invoices.
+    ' J20: Delete removes the customer with the appointments, visits, photos, dispensing and
+    ' invoices, but not the shared default photo the customer had.
     <Fact>
     Public Sub DeleteWithLinkedRows()
         Dim linked = {"appointments", "rx", "rxphotos", "dispense", "invoices", "inv_amounts", "inv_payments", "inv_treatments"}
+        Dim facePhoto = AppDomain.CurrentDomain.BaseDirectory & "/Images/PatPhoto/man-face-1.jpg"
         Ui.Run(Sub()
                    Fresh(linked)
+                   IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(facePhoto))
+                   IO.File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Images/null.jpg", facePhoto, True)
                    Dim id = Customer("ANN", "LEE")
+                   Exec("update patient_details set patient_image=?", "Images\PatPhoto\man-face-1.jpg")
                    Dim other = Customer("BOB", "RAY")
                    For Each p In {id, other}
                        Exec("insert into appointments(app_patientId) values(?)", p)
@@ -317,6 +322,8 @@ Public Class PatFileTests
                        Assert.Equal(t & " 1", t & " " & Scalar("select count(*) from " & t))
                    Next
                    Assert.Equal(1, Rows(f.gridPatient))
+                   Assert.True(IO.File.Exists(facePhoto))
+                   IO.File.Delete(facePhoto)
                    f.Close()
                End Sub)
     End Sub
