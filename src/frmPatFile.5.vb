@@ -17,7 +17,9 @@ Partial Public Class frmPatFile
         Me.Cursor = Cursors.WaitCursor
         gridView()
         DO_Search()
-        If NoName = 0 Then
+        If SCond = "" Then
+            ' DO_Search found no customer and said so: no report opens.
+        ElseIf NoName = 0 Then
             ' This path relies on DO_Search having filled PatientRelation with rows tagged NameS.
             ' The formula picks only those rows, for example {PatientRelation.RelID}=3 for a
             ' contains-name search.

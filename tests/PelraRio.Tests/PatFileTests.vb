@@ -375,7 +375,7 @@ Public Class PatFileTests
     End Sub
 
     ' DO_Search's name modes: 1 first name begins, 2 last name ends, 3 either name holds the text;
-    ' no match gives the failure message.
+    ' no match gives the failure message and no report.
     <Fact>
     Public Sub PrintListNameModes()
         Ui.Run(Sub()
@@ -389,8 +389,10 @@ Public Class PatFileTests
                        Assert.Equal(c(2), CInt(Scalar("select count(*) from PatientRelation where RelID=?", c(0))))
                        Assert.Equal(CLng(c(2)), Scalar("select count(*) from PatientRelation"))
                    Next
+                   Forms.frmReport.Close()
                    PrintList(f, 1, "ZED")
                    Assert.Contains("Sorry, Your Search was Failed. Try Again Later  .... ", Boxes)
+                   Assert.False(Forms.frmReport.Visible)
                    f.Close()
                End Sub)
     End Sub
