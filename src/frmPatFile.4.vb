@@ -68,6 +68,8 @@ Partial Public Class frmPatFile
                 End If
                 ImagePath = .Rows(i).Cells(32).Value.ToString
                 If ImagePath <> imageCell Then imageCell = "0"
+                ' No photo is chosen or cleared yet for this customer.
+                ClearI = 0 : ofdPatientPhoto.FileName = ""
                 'add Patient disease to clbDisease
                 Dim intC As Object
 
@@ -276,6 +278,7 @@ Partial Public Class frmPatFile
         ' Stores the "0" no-photo marker that the grid click also uses.
         ImagePath = 0
         imgname = ""
+        ClearI = 0 : ofdPatientPhoto.FileName = ""
         txtNotes.Text = ""
         txtSePatient.Text = ""
         txtSePatient.Width = 191

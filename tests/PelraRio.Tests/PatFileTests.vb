@@ -328,25 +328,37 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J21: an uploaded photo shows; a cleared one is deleted with the next edit.
+    ' J21: an uploaded photo shows; a cleared one is deleted with the next edit. Neither reaches
+    ' the photo of the customer edited next.
     <Fact>
     Public Sub UploadAndClearPhoto()
         Ui.Run(Sub()
                    Fresh()
-                   Customer("ANN", "LEE")
+                   Dim ann = Customer("ANN", "LEE")
+                   Dim bob = Customer("BOB", "RAY")
+                   Dim own = IO.Path.Combine(IO.Path.GetTempPath, "patfile-own.jpg")
+                   IO.File.WriteAllText(own, "own")
+                   Exec("update patient_details set patient_image=? where patientId=?", own, bob)
                    Dim f = OpenPicked()
                    Dim photo = Upload(f)
                    Assert.Equal(photo, f.pbPatient.ImageLocation)
                    f.cmdEdit.PerformClick()
-                   Dim image As String = Scalar("select patient_image from patient_details")
+                   Dim image As String = Scalar("select patient_image from patient_details where patientId=?", ann)
                    Assert.True(IO.File.Exists(image))
+                   ClickRow(f.gridPatient, 1)
+                   f.cmdEdit.PerformClick()
+                   Assert.Equal("own", IO.File.ReadAllText(own))
                    ClickRow(f.gridPatient, 0)
                    Assert.Equal(image, f.pbPatient.ImageLocation)
                    f.cmdClearPh.PerformClick()
                    Assert.Equal("", f.pbPatient.ImageLocation)
                    f.cmdEdit.PerformClick()
                    Assert.False(IO.File.Exists(image))
-                   Assert.Equal("", Scalar("select patient_image from patient_details"))
+                   Assert.Equal("", Scalar("select patient_image from patient_details where patientId=?", ann))
+                   ClickRow(f.gridPatient, 1)
+                   f.cmdEdit.PerformClick()
+                   Assert.True(IO.File.Exists(own))
+                   Assert.Equal(own, Scalar("select patient_image from patient_details where patientId=?", bob))
                    f.Close()
                End Sub)
     End Sub
