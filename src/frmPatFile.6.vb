@@ -65,8 +65,8 @@ Partial Public Class frmPatFile
 
     ''' <summary>
     ''' Runs on every keystroke and whenever cmbpn or cmbrec changes. Blank search text sets
-    ''' patientId to 0 and returns without showing the grid. Search errors are swallowed, but the
-    ''' grid and panel are still shown.
+    ''' patientId to 0 and returns without showing the grid. A search error is shown, and the grid
+    ''' is not.
     ''' </summary>
     Private Sub PASESR()
         Dim S As Boolean = False
@@ -88,6 +88,8 @@ Partial Public Class frmPatFile
                     .Columns(5).Visible = False
                 End With
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, msgTitle)
+                Exit Sub
             End Try
         End If
         gridResult.Visible = True
