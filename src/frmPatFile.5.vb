@@ -348,7 +348,7 @@ Partial Public Class frmPatFile
         End If
         ' Only these two stored names are relative to the application folder. Any other value is
         ' opened as a path exactly as stored.
-        If patientphotoo = "man-face-1.jpg" Or patientphotoo = "Images\PatPhoto\woman_Face-1.jpg" Then patientphotoo = AppDomain.CurrentDomain.BaseDirectory & patientphotoo
+        If patientphotoo = "Images\PatPhoto\man-face-1.jpg" Or patientphotoo = "Images\PatPhoto\woman_Face-1.jpg" Then patientphotoo = AppDomain.CurrentDomain.BaseDirectory & patientphotoo
         Dim fs As New FileStream(patientphotoo, FileMode.Open, FileAccess.Read)
         Dim br As New BinaryReader(fs)
         ' CInt overflows for files larger than 2,147,483,647 bytes.
