@@ -17,7 +17,9 @@ Partial Public Class frmPatFile
         Me.Cursor = Cursors.WaitCursor
         gridView()
         DO_Search()
-        If NoName = 0 Then
+        If SCond = "" Then
+            ' DO_Search found no customer and said so: no report opens.
+        ElseIf NoName = 0 Then
             ' This path relies on DO_Search having filled PatientRelation with rows tagged NameS.
             ' The formula picks only those rows, for example {PatientRelation.RelID}=3 for a
             ' contains-name search.
@@ -346,7 +348,7 @@ Partial Public Class frmPatFile
         End If
         ' Only these two stored names are relative to the application folder. Any other value is
         ' opened as a path exactly as stored.
-        If patientphotoo = "man-face-1.jpg" Or patientphotoo = "Images\PatPhoto\woman_Face-1.jpg" Then patientphotoo = AppDomain.CurrentDomain.BaseDirectory & patientphotoo
+        If patientphotoo = "Images\PatPhoto\man-face-1.jpg" Or patientphotoo = "Images\PatPhoto\woman_Face-1.jpg" Then patientphotoo = AppDomain.CurrentDomain.BaseDirectory & patientphotoo
         Dim fs As New FileStream(patientphotoo, FileMode.Open, FileAccess.Read)
         Dim br As New BinaryReader(fs)
         ' CInt overflows for files larger than 2,147,483,647 bytes.

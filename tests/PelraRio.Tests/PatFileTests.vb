@@ -280,17 +280,28 @@ Public Class PatFileTests
                    Dim image As String = Scalar("select patient_image from patient_details")
                    Assert.Equal(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "\Images\PatPhoto/patfile-photo.jpg", image)
                    Assert.True(IO.File.Exists(image))
+                   ' With no disease checked the edit saves no disease.
+                   ClickRow(f.gridPatient, 0)
+                   CheckItem(f.clbDisease, False, 28, "")
+                   f.cmdEdit.PerformClick()
+                   Assert.Equal(2, Boxes.FindAll(Function(b) b = MainModule.msgEdited).Count)
+                   Assert.Equal("", Scalar("select patient_disease from patient_details"))
                    f.Close()
                End Sub)
     End Sub
 
-    ' J20: Delete removes the customer with the appointments, visits, photos, dispensing and invoices.
+    ' J20: Delete removes the customer with the appointments, visits, photos, dispensing and
+    ' invoices, but not the shared default photo the customer had.
     <Fact>
     Public Sub DeleteWithLinkedRows()
         Dim linked = {"appointments", "rx", "rxphotos", "dispense", "invoices", "inv_amounts", "inv_payments", "inv_treatments"}
+        Dim facePhoto = AppDomain.CurrentDomain.BaseDirectory & "/Images/PatPhoto/man-face-1.jpg"
         Ui.Run(Sub()
                    Fresh(linked)
+                   IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(facePhoto))
+                   IO.File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Images/null.jpg", facePhoto, True)
                    Dim id = Customer("ANN", "LEE")
+                   Exec("update patient_details set patient_image=?", "Images\PatPhoto\man-face-1.jpg")
                    Dim other = Customer("BOB", "RAY")
                    For Each p In {id, other}
                        Exec("insert into appointments(app_patientId) values(?)", p)
@@ -311,29 +322,43 @@ Public Class PatFileTests
                        Assert.Equal(t & " 1", t & " " & Scalar("select count(*) from " & t))
                    Next
                    Assert.Equal(1, Rows(f.gridPatient))
+                   Assert.True(IO.File.Exists(facePhoto))
+                   IO.File.Delete(facePhoto)
                    f.Close()
                End Sub)
     End Sub
 
-    ' J21: an uploaded photo shows; a cleared one is deleted with the next edit.
+    ' J21: an uploaded photo shows; a cleared one is deleted with the next edit. Neither reaches
+    ' the photo of the customer edited next.
     <Fact>
     Public Sub UploadAndClearPhoto()
         Ui.Run(Sub()
                    Fresh()
-                   Customer("ANN", "LEE")
+                   Dim ann = Customer("ANN", "LEE")
+                   Dim bob = Customer("BOB", "RAY")
+                   Dim own = IO.Path.Combine(IO.Path.GetTempPath, "patfile-own.jpg")
+                   IO.File.WriteAllText(own, "own")
+                   Exec("update patient_details set patient_image=? where patientId=?", own, bob)
                    Dim f = OpenPicked()
                    Dim photo = Upload(f)
                    Assert.Equal(photo, f.pbPatient.ImageLocation)
                    f.cmdEdit.PerformClick()
-                   Dim image As String = Scalar("select patient_image from patient_details")
+                   Dim image As String = Scalar("select patient_image from patient_details where patientId=?", ann)
                    Assert.True(IO.File.Exists(image))
+                   ClickRow(f.gridPatient, 1)
+                   f.cmdEdit.PerformClick()
+                   Assert.Equal("own", IO.File.ReadAllText(own))
                    ClickRow(f.gridPatient, 0)
                    Assert.Equal(image, f.pbPatient.ImageLocation)
                    f.cmdClearPh.PerformClick()
                    Assert.Equal("", f.pbPatient.ImageLocation)
                    f.cmdEdit.PerformClick()
                    Assert.False(IO.File.Exists(image))
-                   Assert.Equal("", Scalar("select patient_image from patient_details"))
+                   Assert.Equal("", Scalar("select patient_image from patient_details where patientId=?", ann))
+                   ClickRow(f.gridPatient, 1)
+                   f.cmdEdit.PerformClick()
+                   Assert.True(IO.File.Exists(own))
+                   Assert.Equal(own, Scalar("select patient_image from patient_details where patientId=?", bob))
                    f.Close()
                End Sub)
     End Sub
@@ -362,7 +387,7 @@ Public Class PatFileTests
     End Sub
 
     ' DO_Search's name modes: 1 first name begins, 2 last name ends, 3 either name holds the text;
-    ' no match gives the failure message.
+    ' no match gives the failure message and no report.
     <Fact>
     Public Sub PrintListNameModes()
         Ui.Run(Sub()
@@ -376,8 +401,10 @@ Public Class PatFileTests
                        Assert.Equal(c(2), CInt(Scalar("select count(*) from PatientRelation where RelID=?", c(0))))
                        Assert.Equal(CLng(c(2)), Scalar("select count(*) from PatientRelation"))
                    Next
+                   Forms.frmReport.Close()
                    PrintList(f, 1, "ZED")
                    Assert.Contains("Sorry, Your Search was Failed. Try Again Later  .... ", Boxes)
+                   Assert.False(Forms.frmReport.Visible)
                    f.Close()
                End Sub)
     End Sub
