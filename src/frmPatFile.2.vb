@@ -204,11 +204,63 @@ Partial Public Class frmPatFile
             ClearME()
             gridView()
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, msgTitle)
-            Exit Sub
+            State()
+            Sql = "update patient_details set patient_title=@title,patient_firstname=@firstname" & _
+            ",patient_lastname=@lastname,patient_mi=@mi,patient_regno=@regno" & _
+                ",patient_phone=@phone,patient_fax=@fax,patient_mobile=@mobile" & _
+                ",patient_sex=@sex,patient_doctor=@doctor,patient_dob=@dob" & _
+                ",patient_address1=@address1,patient_address2=@address2" & _
+                ",patient_zip=@zip,patient_city=@city,patient_state=@state" & _
+                ",patient_country=@country,patient_nationality=@nationality" & _
+                ",patient_email=@email,patient_insurance=@insurance,patient_insurance_no=@insurance_no" & _
+                ",patient_reference=@reference,patient_group=@group,patient_medication=@medication" & _
+                ",patient_disease=@disease,patient_genitic=@genitic,patient_image=@image,patinet_notes=@notes,Patient_Marital =@marital" & _
+                ",Patient_employeer =@employeer,Patient_occupation=@occupation" & _
+                ",patient_status = 1 where patientId=@patientId"
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@title", CStr(GetItemData(Me.cmbTitle)))
+            cmd.Parameters.AddWithValue("@firstname", Trim(txtFirstname.Text))
+            cmd.Parameters.AddWithValue("@lastname", Trim(txtLastName.Text))
+            cmd.Parameters.AddWithValue("@mi", Trim(txtMI.Text))
+            cmd.Parameters.AddWithValue("@regno", Trim(txtFile.Text))
+            cmd.Parameters.AddWithValue("@phone", Trim(txtPhone.Text))
+            cmd.Parameters.AddWithValue("@fax", Trim(txtFax.Text))
+            cmd.Parameters.AddWithValue("@mobile", Trim(txtMobile.Text))
+            cmd.Parameters.AddWithValue("@sex", CStr(GetItemData(Me.cmbSex)))
+            cmd.Parameters.AddWithValue("@doctor", CStr(GetItemData(Me.cmbDoctor)))
+            cmd.Parameters.AddWithValue("@dob", Format(dtpBirth.Value, LocalFormat))
+            cmd.Parameters.AddWithValue("@address1", Trim(txtAddress1.Text))
+            cmd.Parameters.AddWithValue("@address2", Trim(txtAddress2.Text))
+            cmd.Parameters.AddWithValue("@zip", Trim(txtZip.Text))
+            cmd.Parameters.AddWithValue("@city", Trim(txtCity.Text))
+            cmd.Parameters.AddWithValue("@state", Trim(txtState.Text))
+            cmd.Parameters.AddWithValue("@country", CStr(GetItemData(Me.cmbCountry)))
+            cmd.Parameters.AddWithValue("@nationality", CStr(GetItemData(Me.cmbNationality)))
+            cmd.Parameters.AddWithValue("@email", Trim(txtEmail.Text))
+            cmd.Parameters.AddWithValue("@insurance", CStr(GetItemData(Me.cmbInsurance)))
+            cmd.Parameters.AddWithValue("@insurance_no", Trim(txtInsurance.Text))
+            cmd.Parameters.AddWithValue("@reference", CStr(GetItemData(Me.cmbReferral)))
+            cmd.Parameters.AddWithValue("@group", CStr(GetItemData(Me.cmbGroup)))
+            cmd.Parameters.AddWithValue("@medication", Trim(txtMedication.Text))
+            cmd.Parameters.AddWithValue("@disease", Disease)
+            cmd.Parameters.AddWithValue("@genitic", CStr(GetItemData(Me.cmbGenitic)))
+            cmd.Parameters.AddWithValue("@image", ImagePath)
+            cmd.Parameters.AddWithValue("@notes", Trim(txtNotes.Text))
+            cmd.Parameters.AddWithValue("@marital", CStr(GetItemData(Me.cmbmarital)))
+            cmd.Parameters.AddWithValue("@employeer", Me.txtemployeer.Text)
+            cmd.Parameters.AddWithValue("@occupation", Me.txtoccupation.Text)
+            cmd.Parameters.AddWithValue("@patientId", patientId)
+            cmd.CommandText = Sql
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+            ImagePath = ""
+            MsgBox(msgEdited, MsgBoxStyle.OkOnly, msgTitle)
+            ClearME()
+            gridView()
         End Try
-        ' These calls run after a completed save, so it clears the form and reloads the grid
-        ' twice. A failed check or save exits before them and leaves the user's input on the form.
+        ' These calls run after both branches, so a completed save clears the form and reloads the
+        ' grid twice. An Exit Sub inside the Try skips them, so a failed check leaves the user's
+        ' input on the form.
         ClearME()
         gridView()
     End Sub

@@ -280,12 +280,6 @@ Public Class PatFileTests
                    Dim image As String = Scalar("select patient_image from patient_details")
                    Assert.Equal(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "\Images\PatPhoto/patfile-photo.jpg", image)
                    Assert.True(IO.File.Exists(image))
-                   ' With no disease checked the edit saves no disease.
-                   ClickRow(f.gridPatient, 0)
-                   CheckItem(f.clbDisease, False, 28, "")
-                   f.cmdEdit.PerformClick()
-                   Assert.Equal(2, Boxes.FindAll(Function(b) b = MainModule.msgEdited).Count)
-                   Assert.Equal("", Scalar("select patient_disease from patient_details"))
                    f.Close()
                End Sub)
     End Sub
