@@ -101,15 +101,7 @@ Public Class AppointmentTests
     ''' A test body run under a day-first culture that writes two-digit years (07-01-30).
     ''' </summary>
     Private Shared Function DayFirst(ByVal body As Action) As Action
-        Return Sub()
-                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-BE")
-                   Try
-                       body()
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = culture
-                   End Try
-               End Sub
+        Return Sub() InCulture("fr-BE", body)
     End Function
 
     ''' <summary>

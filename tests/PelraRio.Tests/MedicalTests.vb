@@ -63,17 +63,6 @@ Public Class MedicalTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ' Runs the action on a machine whose culture is the name (day-first dates, comma decimals for de-DE).
-    Private Shared Sub InCulture(ByVal name As String, ByVal action As Action)
-        Dim before = Threading.Thread.CurrentThread.CurrentCulture
-        Try
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
-            action()
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = before
-        End Try
-    End Sub
-
     Private Shared Function Report() As String
         Assert.True(Forms.frmReport.Visible)
         Report = Forms.frmReport.rptViewer.Text

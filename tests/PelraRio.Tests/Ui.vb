@@ -88,6 +88,17 @@ Public Module Ui
         GetType(ToolStripItem).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(item, {EventArgs.Empty})
     End Sub
 
+    ' Runs the action on a machine whose culture is the name (day-first dates, comma decimals for de-DE).
+    Public Sub InCulture(ByVal name As String, ByVal action As Action)
+        Dim before = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+            action()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = before
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Runs SQL on the tests' database, values as parameters.
     ''' </summary>
