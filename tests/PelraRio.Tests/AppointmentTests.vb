@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The appointment jobs (J2-J13): FrmAPP_Info, the list frmApp and the invoice hand-over, driven
+''' The appointments: FrmAPP_Info, the list frmApp and the invoice hand-over, driven
 ''' through their controls over the clinic database, and the rules they rest on.
 ''' </summary>
 Public Class AppointmentTests
@@ -13,7 +13,7 @@ Public Class AppointmentTests
     Private Const Ray As Integer = 2
 
     ''' <summary>
-    ''' Empties the tables the jobs use, puts back the seeded provider (09:00-17:00, 30-minute
+    ''' Empties the tables these tests use, puts back the seeded provider (09:00-17:00, 30-minute
     ''' slots, break 13:00-14:00) and closes the forms inside Main.
     ''' </summary>
     Private Shared Sub Fresh()
@@ -115,7 +115,7 @@ Public Class AppointmentTests
         Return Forms.FrmAPP_Info
     End Function
 
-    ' J2: the form opens inside Main with the provider, title, status, sex and doctor lists, and
+    ' The form opens inside Main with the provider, title, status, sex and doctor lists, and
     ' the status list's positions are the status codes that are saved.
     <Fact>
     Public Sub FormOpensWithLists()
@@ -134,7 +134,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J3: picking the provider and day rebuilds TIMINGS and lists the slots of the working hours,
+    ' Picking the provider and day rebuilds TIMINGS and lists the slots of the working hours,
     ' leaving out those starting within the break, ends included.
     <Fact>
     Public Sub ProviderAndDayBuildSlots()
@@ -152,7 +152,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J3: a day off (codes 0 Saturday .. 6 Friday) and each holiday option turn the provider away.
+    ' A day off (codes 0 Saturday .. 6 Friday) and each holiday option turn the provider away.
     <Fact>
     Public Sub DayOffAndHolidaysTurnProviderAway()
         Ui.Run(Sub()
@@ -178,7 +178,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J4: typing a name or a mobile lists matches by last or first name and record count; a row
+    ' Typing a name or a mobile lists matches by last or first name and record count; a row
     ' click fills the customer, or tells that it cannot.
     <Fact>
     Public Sub SearchGridFindsAndRowClickFills()
@@ -212,7 +212,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J5: a complete booking of a known customer, picked in the grid or typed by full name, is
+    ' A complete booking of a known customer, picked in the grid or typed by full name, is
     ' saved with its day, slots and status.
     <Fact>
     Public Sub SaveBooksAppointment()
@@ -304,7 +304,7 @@ Public Class AppointmentTests
                End Sub))
     End Sub
 
-    ' J5, J6: an unknown name opens the new-customer panel; its save registers the customer with
+    ' An unknown name opens the new-customer panel; its save registers the customer with
     ' the next file number and the default disease, fills the booking, which then saves.
     <Fact>
     Public Sub NewCustomerPanelRegistersAndBooks()
@@ -362,7 +362,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J7: the panel's Button3 opens the customer's full file in frmPatFile, filled (also with no
+    ' The panel's Button3 opens the customer's full file in frmPatFile, filled (also with no
     ' middle initial), as an existing one.
     <Fact>
     Public Sub PanelOpensCustomerFile()
@@ -384,7 +384,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J8: the list shows the appointments, filters by customer, shows a newly saved one, and a
+    ' The list shows the appointments, filters by customer, shows a newly saved one, and a
     ' double-click loads one into the appointment form for edit.
     <Fact>
     Public Sub ListFiltersRefreshesAndOpensRow()
@@ -422,7 +422,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J9: editing moves the appointment and refreshes the list.
+    ' Editing moves the appointment and refreshes the list.
     <Fact>
     Public Sub EditMovesAppointment()
         Ui.Run(Sub()
@@ -472,7 +472,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J10: a follow-up books the same customer and provider on a later day.
+    ' A follow-up books the same customer and provider on a later day.
     <Fact>
     Public Sub FollowUpBooksLaterDay()
         Ui.Run(Sub()
@@ -515,7 +515,7 @@ Public Class AppointmentTests
                End Sub))
     End Sub
 
-    ' J11: the invoice opens inside Main with the customer and provider filled and locked; a
+    ' The invoice opens inside Main with the customer and provider filled and locked; a
     ' cancelled appointment gets no invoice and no follow-up.
     <Fact>
     Public Sub InvoiceFromAppointment()
@@ -543,7 +543,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J12: choosing a status shows its colour; a colour picked for it is saved in App_Status.
+    ' Choosing a status shows its colour; a colour picked for it is saved in App_Status.
     <Fact>
     Public Sub StatusColourShownAndSaved()
         Ui.Run(Sub()
@@ -571,7 +571,7 @@ Public Class AppointmentTests
                End Sub)
     End Sub
 
-    ' J13: Clear empties the booking, back to a new one, and rebuilds TIMINGS.
+    ' Clear empties the booking, back to a new one, and rebuilds TIMINGS.
     <Fact>
     Public Sub ClearResetsForm()
         Ui.Run(Sub()

@@ -49,7 +49,7 @@ Public Class FollowupPackageTests
         f.Dtdate.Value = day
     End Sub
 
-    ' J38: the day's calls, narrowed by customer and by provider; a row click loads the call.
+    ' The day's calls, narrowed by customer and by provider; a row click loads the call.
     <Fact>
     Public Sub FollowupListsTheDaysCallsFiltersAndLoadsARow()
         Ui.Run(Sub()
@@ -68,8 +68,8 @@ Public Class FollowupPackageTests
                            .Dtdate.Value = Date.Today.AddDays(1)
                            Assert.Equal(1, .gridfollowup.Rows.Count)
                            .Dtdate.Value = Date.Today
-                           Dim bob = If(.gridfollowup.Rows(0).Cells(1).Value = "Bob Ray", 0, 1)
-                           ClickCell(.gridfollowup, bob, 1)
+                           Dim bobRow = If(.gridfollowup.Rows(0).Cells(1).Value = "Bob Ray", 0, 1)
+                           ClickCell(.gridfollowup, bobRow, 1)
                            Assert.Equal("call Bob", .txtNotes.Text)
                            Assert.Equal("Bob Ray", .cmbpatient.Text)
                            Assert.Equal("Second Provider", .cmbdoctor.Text)
@@ -80,7 +80,7 @@ Public Class FollowupPackageTests
                End Sub)
     End Sub
 
-    ' J39 in the Basic edition: Save and Edit end at the upgrade prompt and change nothing.
+    ' In the Basic edition, Save and Edit end at the upgrade prompt and change nothing.
     <Fact>
     Public Sub FollowupSaveAndEditStopAtTheEditionPrompt()
         Ui.Run(Sub()
@@ -102,7 +102,7 @@ Public Class FollowupPackageTests
                End Sub)
     End Sub
 
-    ' J39 with the module: a call is saved with its date and time, edited, then deleted.
+    ' With the module: a call is saved with its date and time, edited, then deleted.
     <Fact>
     Public Sub FollowupSavesEditsAndDeletesWithTheModule()
         Ui.Run(Sub()
@@ -168,7 +168,7 @@ Public Class FollowupPackageTests
                End Sub)
     End Sub
 
-    ' J40: Print rebuilds reminder_follow for the chosen day and opens the reminder report.
+    ' Print rebuilds reminder_follow for the chosen day and opens the reminder report.
     <Fact>
     Public Sub FollowupPrintRebuildsTheReminderView()
         Ui.Run(Sub()
@@ -206,7 +206,7 @@ Public Class FollowupPackageTests
         button.PerformClick()
     End Sub
 
-    ' J41: the form opens with its tables, the charges list filtered All/Service/Product.
+    ' The form opens with its tables, the charges list filtered All/Service/Product.
     <Fact>
     Public Sub PackageOpensWithItsTablesAndFiltersCharges()
         Ui.Run(Sub()
@@ -225,7 +225,7 @@ Public Class FollowupPackageTests
                End Sub)
     End Sub
 
-    ' J42: adding a charge twice raises its quantity and price; removing steps it down, then out.
+    ' Adding a charge twice raises its quantity and price; removing steps it down, then out.
     <Fact>
     Public Sub PackageChargeQuantityStepsUpAndDown()
         Ui.Run(Sub()
@@ -246,7 +246,7 @@ Public Class FollowupPackageTests
                End Sub)
     End Sub
 
-    ' J43: a package is saved with its charges, found by name and price, edited and deleted.
+    ' A package is saved with its charges, found by name and price, edited and deleted.
     <Fact>
     Public Sub PackageSavesSearchesEditsAndDeletes()
         Ui.Run(Sub()

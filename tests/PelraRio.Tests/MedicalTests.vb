@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Medical records (frmPatMedical): jobs J29-J37 and the rules of its search, visit history and
+''' Medical records (frmPatMedical) and the rules of its search, visit history and
 ''' edition prompt.
 ''' </summary>
 Public Class MedicalTests
@@ -69,7 +69,7 @@ Public Class MedicalTests
         Forms.frmReport.Close()
     End Function
 
-    ' J29: the lists are filled, the grid shows each customer's latest visit with its count, the ICD9 grid is loaded.
+    ' The lists are filled, the grid shows each customer's latest visit with its count, the ICD9 grid is loaded.
     <Fact>
     Public Sub OpensWithListsAndLatestVisits()
         Ui.Run(Sub()
@@ -96,7 +96,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J30: picking a customer shows today's invoiced treatments, the prescriptions and the blood class.
+    ' Picking a customer shows today's invoiced treatments, the prescriptions and the blood class.
     <Fact>
     Public Sub PickCustomerShowsTreatmentsPrescriptionsBlood()
         Ui.Run(Sub()
@@ -123,7 +123,7 @@ Public Class MedicalTests
         f.txtblood.Text = "B+"
     End Sub
 
-    ' J31 (gated): in this edition Save stops at the prompt and stores nothing.
+    ' In this edition Save stops at the prompt and stores nothing.
     <Fact>
     Public Sub SaveStopsAtEditionPrompt()
         Ui.Run(Sub()
@@ -137,7 +137,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J31 with the module allowed: the visit and the customer's blood class are stored.
+    ' With the module allowed: the visit and the customer's blood class are stored.
     <Fact>
     Public Sub SaveStoresVisitAndBlood()
         Ui.Run(Sub()
@@ -157,7 +157,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J32 (gated): a loaded visit is not changed in this edition.
+    ' A loaded visit is not changed in this edition.
     <Fact>
     Public Sub EditStopsAtEditionPrompt()
         Ui.Run(Sub()
@@ -170,7 +170,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J32 with the module allowed: a customer's only visit is updated at once, blood class too, on a comma-decimal machine.
+    ' With the module allowed: a customer's only visit is updated at once, blood class too, on a comma-decimal machine.
     <Fact>
     Public Sub EditUpdatesVisitAndBlood()
         Ui.Run(Sub()
@@ -200,7 +200,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J32 rule: with several visits the first Edit only lists them; the visit picked there is the one updated.
+    ' With several visits the first Edit only lists them; the visit picked there is the one updated.
     ' Ann's visits have no temperature unit; the older one is in feet, with a treatment.
     <Fact>
     Public Sub EditOfSeveralVisitsGoesThroughHistory()
@@ -233,7 +233,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J33: a customer's only visit is deleted after the confirmation.
+    ' A customer's only visit is deleted after the confirmation.
     <Fact>
     Public Sub DeleteVisit()
         Ui.Run(Sub()
@@ -247,7 +247,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J33 rule: with several visits the first Delete lists them; the visit picked there is deleted.
+    ' With several visits the first Delete lists them; the visit picked there is deleted.
     <Fact>
     Public Sub DeleteOfSeveralVisitsGoesThroughHistory()
         Ui.Run(Sub()
@@ -260,13 +260,13 @@ Public Class MedicalTests
                    ClickRow(f.gridViewVis, RowOf(f.gridViewVis, "rx_weight", 70))
                    Ui.Answers.Enqueue(DialogResult.Yes)
                    f.cmdDelete.PerformClick()
-                   Assert.Equal("80,90", String.Join(",", CType(Scalar("select group_concat(rx_weight order by rx_weight) from RX"), String)))
+                   Assert.Equal("80,90", Scalar("select group_concat(rx_weight order by rx_weight) from RX"))
                    Assert.False(f.gridViewVis.Visible)
                    f.Close()
                End Sub)
     End Sub
 
-    ' J34: provider filter, and a customer picked in the name search.
+    ' Provider filter, and a customer picked in the name search.
     <Fact>
     Public Sub SearchByProviderAndCustomer()
         Ui.Run(Sub()
@@ -280,7 +280,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J34 rule: each vital sign with each operator.
+    ' Each vital sign with each operator.
     <Fact>
     Public Sub SearchByVitalSigns()
         Ui.Run(Sub()
@@ -307,7 +307,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J34 rule: blood class (no operator asked) and sex filters.
+    ' Blood class (no operator asked) and sex filters.
     <Fact>
     Public Sub SearchByBloodClassAndSex()
         Ui.Run(Sub()
@@ -322,7 +322,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J34 rule: a text search lists every matching visit, not only the latest; Clear goes back to the latest.
+    ' A text search lists every matching visit, not only the latest; Clear goes back to the latest.
     <Fact>
     Public Sub TextSearchListsEveryMatchingVisit()
         Ui.Run(Sub()
@@ -338,7 +338,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J35: the name or mobile search grid lists matches; a click picks the customer.
+    ' The name or mobile search grid lists matches; a click picks the customer.
     <Fact>
     Public Sub NameSearchGridPicksCustomer()
         Ui.Run(Sub()
@@ -356,7 +356,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J36: typing looks up ICD9 codes, a click adds it to the diagnosis; add (Button2 and PicSave) and delete codes.
+    ' Typing looks up ICD9 codes, a click adds it to the diagnosis; add (Button2 and PicSave) and delete codes.
     <Fact>
     Public Sub Icd9LookupAddDelete()
         Ui.Run(Sub()
@@ -391,7 +391,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J37: medical report, prescriptions (view Doctor_Pat_Visit rebuilt) and weight graph open in frmReport.
+    ' Medical report, prescriptions (view Doctor_Pat_Visit rebuilt) and weight graph open in frmReport.
     <Fact>
     Public Sub PrintReports()
         Ui.Run(Sub()
@@ -419,7 +419,7 @@ Public Class MedicalTests
                End Sub)
     End Sub
 
-    ' J37 rule: the prints ask for a provider or customer when none is chosen.
+    ' The prints ask for a provider or customer when none is chosen.
     <Fact>
     Public Sub PrintsAskForProviderOrCustomer()
         Ui.Run(Sub()

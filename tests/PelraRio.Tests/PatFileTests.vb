@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The customer file frmPatFile (J14-J28), opened from Main's menu over the clinic database.
+''' The customer file frmPatFile, opened from Main's menu over the clinic database.
 ''' </summary>
 Public Class PatFileTests
 
@@ -80,7 +80,7 @@ Public Class PatFileTests
         f.txtMobile.Text = "0555"
     End Sub
 
-    ' J14: the form opens inside Main with its lists, the proposed file number and the grid.
+    ' The form opens inside Main with its lists, the proposed file number and the grid.
     <Fact>
     Public Sub OpensWithListsFileNumberAndGrid()
         Ui.Run(Sub()
@@ -101,7 +101,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J15: the filter boxes narrow the grid on Search.
+    ' The filter boxes narrow the grid on Search.
     <Fact>
     Public Sub FilterBoxesNarrowTheGrid()
         Ui.Run(Sub()
@@ -152,7 +152,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J16: the quick search lists by name or number within the record limit; a click fills the
+    ' The quick search lists by name or number within the record limit; a click fills the
     ' exact-name search.
     <Fact>
     Public Sub QuickSearchAndClickFillsExactName()
@@ -184,7 +184,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J17: a grid row fills the form with that customer, the diseases checked; a customer with
+    ' A grid row fills the form with that customer, the diseases checked; a customer with
     ' no insurance or referral then shows -Select- in both lists.
     <Fact>
     Public Sub RowClickFillsForm()
@@ -213,7 +213,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J18: Save inserts the new customer with the checked diseases and clears the form.
+    ' Save inserts the new customer with the checked diseases and clears the form.
     <Fact>
     Public Sub SaveNewCustomer()
         Ui.Run(Sub()
@@ -258,7 +258,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J19: Edit checks the e-mail, then saves the fields, the diseases and the uploaded photo,
+    ' Edit checks the e-mail, then saves the fields, the diseases and the uploaded photo,
     ' copied under the program folder.
     <Fact>
     Public Sub EditCustomerWithPhoto()
@@ -284,7 +284,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J20: Delete removes the customer with the appointments, visits, photos, dispensing and
+    ' Delete removes the customer with the appointments, visits, photos, dispensing and
     ' invoices, but not the shared default photo the customer had.
     <Fact>
     Public Sub DeleteWithLinkedRows()
@@ -322,7 +322,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J21: an uploaded photo shows; a cleared one is deleted with the next edit. Neither reaches
+    ' An uploaded photo shows; a cleared one is deleted with the next edit. Neither reaches
     ' the photo of the customer edited next.
     <Fact>
     Public Sub UploadAndClearPhoto()
@@ -364,7 +364,7 @@ Public Class PatFileTests
         Return Forms.frmReport.rptViewer.SelectionFormula
     End Function
 
-    ' J22: with no filter the list prints every customer through PatientRelation (RelID 4).
+    ' With no filter the list prints every customer through PatientRelation (RelID 4).
     <Fact>
     Public Sub PrintListOfAll()
         Ui.Run(Sub()
@@ -424,7 +424,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J23: one customer prints with the photo table (the blank photo when there is none).
+    ' One customer prints with the photo table (the blank photo when there is none).
     <Fact>
     Public Sub PrintOneCustomer()
         Ui.Run(Sub()
@@ -443,7 +443,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J24: the graph needs a kind; City opens its report for the date range.
+    ' The graph needs a kind; City opens its report for the date range.
     <Fact>
     Public Sub GraphReport()
         Ui.Run(Sub()
@@ -460,7 +460,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J25: a nationality is added with the next id and listed.
+    ' A nationality is added with the next id and listed.
     <Fact>
     Public Sub AddNationality()
         Ui.Run(Sub()
@@ -499,7 +499,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J26: the e-mail button tells when the customer has no e-mail.
+    ' The e-mail button tells when the customer has no e-mail.
     <Fact>
     Public Sub MailWithoutAddress()
         Ui.Run(Sub()
@@ -511,7 +511,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J27: "-Add New-" opens the list's form and marks this form as the caller.
+    ' "-Add New-" opens the list's form and marks this form as the caller.
     <Fact>
     Public Sub AddNewOpensForms()
         Ui.Run(Sub()
@@ -548,7 +548,7 @@ Public Class PatFileTests
                End Sub)
     End Sub
 
-    ' J28: "Select All" checks and unchecks every disease (the click toggles the item, then the
+    ' "Select All" checks and unchecks every disease (the click toggles the item, then the
     ' selection event runs).
     <Fact>
     Public Sub DiseaseSelectAll()

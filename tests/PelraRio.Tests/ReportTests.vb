@@ -1,6 +1,6 @@
 Public Class ReportTests
 
-    ' J44: frmReport holds the report class its case names; the selection formula and the
+    ' frmReport holds the report class its case names; the selection formula and the
     ' parameters reach the viewer, which shows them.
     <Fact>
     Public Sub ReportWindowShowsTheChosenReportWithFilterAndParameters()

@@ -1,6 +1,6 @@
 Public Class StartTests
 
-    ' J1: the start connects, reads the setup row and the employee lists, and Main is the MDI
+    ' The start connects, reads the setup row and the employee lists, and Main is the MDI
     ' window whose menu opens the forms inside it.
     <Fact>
     Public Sub StartConnectsAndOpensMain()
