@@ -360,7 +360,7 @@ Partial Public Class FrmAPP_Info
         TxtMobile.Text = ""
         CmdInvoice.Enabled = False
         cmdSave.Enabled = True
-        FormValidate(CType(Me, Form))
+        FormValidate(Me)
 
         cmdEdit.Enabled = False
         CmdFollow.Enabled = False

@@ -4,7 +4,7 @@ Partial Public Class FrmAPP_Info
     Inherits System.Windows.Forms.Form
 
     Public AppID As Integer
-    Public TXTFORM As String
+    Public AppFrom As String
     Public ISEDIT As Boolean
     Dim StrFrom As String
     Dim StatusColor As Integer
@@ -22,7 +22,7 @@ Partial Public Class FrmAPP_Info
 #Region " Codes "
     ''' <summary>
     ''' Opens an existing appointment for edit, follow-up or invoice: fills the fields with it and
-    ''' sets what those buttons read (AppID, ISEDIT, TXTFORM, Dt, StrFrom, cmbPatient).
+    ''' sets what those buttons read (AppID, ISEDIT, AppFrom, Dt, StrFrom, cmbPatient).
     ''' </summary>
     Public Sub LoadAppointment(ByVal id As Integer)
         Dim app As New DataTable
@@ -39,7 +39,7 @@ Partial Public Class FrmAPP_Info
             ISEDIT = True
             Dt = .Item("app_date_modified")
             StrFrom = Format(.Item("app_time_from"), "HH:mm")
-            TXTFORM = Format(.Item("app_time_from"), "t")
+            AppFrom = Format(.Item("app_time_from"), "t")
             DtPicker.Value = Dt
             SelectCombo(cmbDoctor, .Item("app_doctor"), "")
             CmbFrom.SelectedIndex = CmbFrom.FindStringExact(StrFrom)
@@ -171,7 +171,7 @@ Partial Public Class FrmAPP_Info
                 Duration(2) = OTTo
                 If Duration(0) < Duration(2) And Duration(3) > Duration(1) Then
                     If ISEDIT Then
-                        If OTFrom <> TXTFORM Then
+                        If OTFrom <> AppFrom Then
                             MsgBox("This Customer Has An Appointment with Another Provider,please select another time", MsgBoxStyle.Critical, Clinic)
                             Exit Sub
                         End If
@@ -181,7 +181,7 @@ Partial Public Class FrmAPP_Info
 
                 If (Duration(1) >= Duration(0) And Duration(1) <= Duration(3)) And (Duration(2) >= Duration(0) And Duration(2) <= Duration(3)) Then
                     If ISEDIT Then
-                        If OTFrom <> TXTFORM Then
+                        If OTFrom <> AppFrom Then
                             MsgBox("This Customer Has An Appointment with Another Provider,please select another time", MsgBoxStyle.Critical, Clinic)
                             Exit Sub
                         End If
@@ -214,7 +214,7 @@ Partial Public Class FrmAPP_Info
 
                 If (Duration(0) >= Duration(1) And Duration(0) <= Duration(2)) And (Duration(3) >= Duration(1) And Duration(3) <= Duration(2)) Then
                     If ISEDIT Then
-                        If OTFrom <> TXTFORM Then
+                        If OTFrom <> AppFrom Then
                             MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                             Exit Sub
                         End If
@@ -223,25 +223,25 @@ Partial Public Class FrmAPP_Info
 
                 If (Duration(1) >= Duration(0) And Duration(1) <= Duration(3)) And (Duration(2) >= Duration(0) And Duration(2) <= Duration(3)) Then
                     If ISEDIT Then
-                        If OTFrom <> TXTFORM Then
+                        If OTFrom <> AppFrom Then
                             MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                             Exit Sub
                         End If
                     End If
                 End If
 
-                If CDate(Duration(1)) < CDate(Duration(3)) Then
-                    If CDate(Duration(1)) >= CDate(Duration(0)) Then
+                If Duration(1) < Duration(3) Then
+                    If Duration(1) >= Duration(0) Then
                         If ISEDIT Then
-                            If OTFrom <> TXTFORM Then
+                            If OTFrom <> AppFrom Then
                                 MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                                 Exit Sub
                             End If
                         End If
                     End If
-                    If CDate(Duration(0)) < CDate(Duration(2)) Then
+                    If Duration(0) < Duration(2) Then
                         If ISEDIT Then
-                            If OTFrom <> TXTFORM Then
+                            If OTFrom <> AppFrom Then
                                 MsgBox("This Provider Has An Appointment with Customer,please select another time", MsgBoxStyle.Critical, Clinic)
                                 Exit Sub
                             End If
@@ -265,7 +265,7 @@ Partial Public Class FrmAPP_Info
         cmd.CommandText = Strsql
         cmd.ExecuteNonQuery()
         MsgBox("Data Edited Successfully!!!", MsgBoxStyle.Information, Clinic)
-        Clearfrm()
+        ClearFrm()
         cmdEdit.Enabled = False
         Me.Close()
         frmApp.Lsub_Refresh()
@@ -377,7 +377,7 @@ Partial Public Class FrmAPP_Info
         cmd.CommandText = Strsql
         cmd.ExecuteNonQuery()
         MsgBox("Data Saved Successfully!!!", MsgBoxStyle.Information, Clinic)
-        Clearfrm()
+        ClearFrm()
         Me.Close()
         frmApp.Lsub_Refresh()
     End Sub

@@ -124,7 +124,6 @@ Partial Public Class FrmAPP_Info
                     ' emp_dayoff holds codes separated by "|". Code 0 maps to Saturday and 6 maps
                     ' to Friday, which is not the DayOfWeek numbering.
                     day_off = Split(Dr.Item("emp_dayoff"), "|")
-                    Dim CurrentDay As String = Date.Today.DayOfWeek
                     For i = 0 To (day_off.Length - 1)
                         Try
                             ' A non-numeric entry throws here and the inner Catch skips it. Codes
@@ -322,8 +321,6 @@ out:
         CmbTo.Items.Clear()
         CmbFrom.Items.Add("-Select-")
         CmbTo.Items.Add("-Select-")
-        Dim Am_Item As Boolean = StartWorkTime.ToShortTimeString.Contains("AM")
-        Dim Readf As Boolean = False
 
         If Dr.IsClosed = False Then Dr.Close()
 
@@ -336,7 +333,6 @@ out:
         Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
         Dim ToArray, ActualTime As Date
-        Dim Ids As Integer
 
         Dr = cmd.ExecuteReader
         ' allArray holds a from/to pair per appointment, so it needs twice the count. A count of 0
@@ -359,7 +355,6 @@ out:
             i2 += 1
         End While
 
-        Dim no4Cal As Boolean = False
 
 
 
@@ -378,7 +373,6 @@ out:
         ' 23.5, and 23.5 - 1 = 22.5 rounds to 22, giving 23 slots.
         For j = 0 To Doctor_Cut_Total - 1
 
-            ActualTime = ActualTime
             ToArray = ActualTime.AddMinutes(min_per_apps)
             Dim tempFrom As String = Format(ActualTime, "HH:mm")
             Dim tempTo As String = Format(ToArray, "HH:mm")

@@ -156,7 +156,7 @@ Partial Public Class FrmAPP_Info
         frmPatFile.txtMI.Text = TXTMed.Text
         frmPatFile.txtMobile.Text = TXTMob.Text
         SelectCombo(frmPatFile.cmbDoctor, CInt(DocID), "")
-        SelectCombo(frmPatFile.cmbTitle, CInt(GetItemData(cmbTitle, -1)), "")
+        SelectCombo(frmPatFile.cmbTitle, GetItemData(cmbTitle, -1), "")
         frmPatFile.patientId = CInt(PatId)
         PnlPatient.Visible = False
         ' Save is disabled and Edit enabled so the record opens as an existing patient.
