@@ -18,7 +18,7 @@ Partial Class frmPatFile
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents dtpBirth As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdEmail As System.Windows.Forms.Button
     Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents cmdEdit As System.Windows.Forms.Button
     Friend WithEvents cmdClear As System.Windows.Forms.Button

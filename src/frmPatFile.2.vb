@@ -32,11 +32,9 @@ Partial Public Class frmPatFile
 
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         'Start Code Changes Before Edit
-        Dim Flag As Boolean = True
         ' The form-wide check runs first. If it fails, the method returns before any field marks
         ' are set.
-        Flag = TextValidation(Me)
-        If Flag = False Then Exit Sub
+        If Not TextValidation(Me) Then Exit Sub
         Dim Disease As String = ""
         ' The codes of the checked diseases, each followed by a comma; "Select All" adds a leading 0.
         For intC As Integer = 0 To clbDisease.Items.Count - 1
@@ -114,7 +112,6 @@ Partial Public Class frmPatFile
                 Err.Clear()
             End If
             '--------------------------------------
-            Dim ImageName As String = ""
             ' Errors from creating the folder, copying or deleting the photo are swallowed. The
             ' record update below still runs, and @image gets whatever ImagePath holds at that
             ' point.
@@ -201,7 +198,7 @@ Partial Public Class frmPatFile
             ' new one is set.
             ImagePath = ""
             MsgBox(msgEdited, MsgBoxStyle.OkOnly, msgTitle)
-            ClearME()
+            clearME()
             gridView()
         Catch ex As Exception
             State()
@@ -255,13 +252,13 @@ Partial Public Class frmPatFile
             cmd.Parameters.Clear()
             ImagePath = ""
             MsgBox(msgEdited, MsgBoxStyle.OkOnly, msgTitle)
-            ClearME()
+            clearME()
             gridView()
         End Try
         ' These calls run after both branches, so a completed save clears the form and reloads the
         ' grid twice. An Exit Sub inside the Try skips them, so a failed check leaves the user's
         ' input on the form.
-        ClearME()
+        clearME()
         gridView()
     End Sub
 

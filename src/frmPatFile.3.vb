@@ -7,10 +7,9 @@ Partial Public Class frmPatFile
     ''' ORDER BY.
     ''' </summary>
     Public Sub gridView()
-        Dim strWhere, clause As String
+        Dim strWhere As String
         Dim counter As Integer
         strWhere = ""
-        clause = ""
 
         ' The name filter applies only when the search box has non-blank text after trimming.
         ' Single quotes are doubled so the text stays inside the SQL literal, e.g. O'Neil becomes

@@ -73,26 +73,23 @@ Partial Public Class frmPatFile
                 'add Patient disease to clbDisease
                 Dim intC As Object
 
-                Dim resp As Object, x As Object
-                Dim imageDD As String
-                Dim Boo As Boolean
+                Dim diseaseCodes As Object
+                Dim checkAll As Boolean
 
                 ' A null disease cell fails here and jumps to the Catch, which still sets the
                 ' report formula.
-                imageDD = .Rows(i).Cells(31).Value
-                imageDD = "(" & imageDD & ")"
-                resp = Split(.Rows(i).Cells(31).Value, ",")
+                diseaseCodes = Split(.Rows(i).Cells(31).Value, ",")
 
-                Boo = True
+                checkAll = True
                 ' A leading 0 in the disease list checks every item first, otherwise every item is
                 ' cleared. Each listed value is then checked. A non-numeric first value throws and
                 ' lands in the Catch.
-                If resp(0) = 0 Then Boo = True Else Boo = False
+                If diseaseCodes(0) = 0 Then checkAll = True Else checkAll = False
                 For intC = 0 To clbDisease.Items.Count - 1
-                    clbDisease.SetItemChecked(intC, Boo)
+                    clbDisease.SetItemChecked(intC, checkAll)
                 Next
-                For intC = 0 To UBound(resp)
-                    CheckItem(clbDisease, True, resp(intC), "")
+                For intC = 0 To UBound(diseaseCodes)
+                    CheckItem(clbDisease, True, diseaseCodes(intC), "")
                 Next
                 Gs_SelectionFormula = ""
                 'Add to Formula
@@ -134,7 +131,7 @@ Partial Public Class frmPatFile
         SendKeys.Send("{End}")
     End Sub
 
-    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+    Private Sub cmdEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEmail.Click
         ' Opens the default mail client addressed to the patient through a mailto: link.
         If txtEmail.Text <> "" Then
             Process.Start("mailto:" & txtEmail.Text)
@@ -233,10 +230,6 @@ Partial Public Class frmPatFile
         ApplyFormat(Dtfrom)
         ApplyFormat(Dtto)
         Dim intC As Object
-        Dim Str As Object
-        Dim radSWrong, radSStart, radSContain, radSAll As Object
-        Dim radBWith, radBBetween, radBAll, radBWrong, radBetween As Object
-        Str = ""
 
         cmbTitle.SelectedIndex = 0
         txtFirstname.Text = ""
@@ -295,15 +288,6 @@ Partial Public Class frmPatFile
         gridResult.Visible = False
         pPoss.Visible = False
         SCond = ""
-        radSWrong = False
-        radSStart = False
-        radSContain = False
-        radSAll = False
-        radBWith = False
-        radBBetween = False
-        radBAll = False
-        radBWrong = False
-        radBetween = False
         NameS = 0
 
         Gs_SelectionFormula = ""
@@ -330,7 +314,6 @@ Partial Public Class frmPatFile
         FormValidate(Me)
         cmdDelete.Enabled = False
         cmdEdit.Enabled = False
-        Str = Nothing
         ' These run after FormValidate, so the insurance and provider permissions win over
         ' whatever it enabled.
         If Access_Insurance = False Then

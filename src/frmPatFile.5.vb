@@ -150,7 +150,7 @@ Partial Public Class frmPatFile
         End If
         If cmbSeDoctor.SelectedIndex > 0 Then
             Doctor = True
-            NId = CInt(GetItemData(cmbSeDoctor, -1))
+            NId = GetItemData(cmbSeDoctor, -1)
             If Doctor = True Then
                 If SCond = "" Then
                     SCond = "where Patient_doctor = " & NId
@@ -170,7 +170,7 @@ Partial Public Class frmPatFile
         End If
         If cmbSeGroup.SelectedIndex > 0 Then
             Group = True
-            NId = CInt(GetItemData(cmbSeGroup, -1))
+            NId = GetItemData(cmbSeGroup, -1)
             If Group = True Then
                 If SCond = "" Then
                     SCond = "where patient_group = " & NId
@@ -183,7 +183,7 @@ Partial Public Class frmPatFile
         End If
         If cmbSeInsuCo.SelectedIndex > 0 Then
             InsuranceCo = True
-            NId = CInt(GetItemData(cmbSeInsuCo, -1))
+            NId = GetItemData(cmbSeInsuCo, -1)
             If InsuranceCo = True Then
                 If SCond = "" Then
                     SCond = "where patient_insurance = " & NId
@@ -196,7 +196,7 @@ Partial Public Class frmPatFile
         End If
         If cmbSeSex.SelectedIndex > 0 Then
             Sex = True
-            NId = CInt(GetItemData(cmbSeSex, -1))
+            NId = GetItemData(cmbSeSex, -1)
             If Sex = True Then
                 If SCond = "" Then
                     SCond = "where patient_sex = " & NId
@@ -209,7 +209,7 @@ Partial Public Class frmPatFile
         End If
         If cmbSeCountry.SelectedIndex > 0 Then
             Country = True
-            NId = CInt(GetItemData(cmbSeCountry, -1))
+            NId = GetItemData(cmbSeCountry, -1)
             If Country = True Then
                 If SCond = "" Then
                     SCond = "where patient_country = " & NId
@@ -242,8 +242,8 @@ Partial Public Class frmPatFile
             ' is set and no partial-name mode applies. The filter is then stored as the view
             ' PatDet, and NoName = 1 makes cmdPriList_Click pick the "_view" report family.
             NoName = 1
-            sql = SelectQ & SCond
-            cmd.CommandText = sql
+            Sql = SelectQ & SCond
+            cmd.CommandText = Sql
             Dr = cmd.ExecuteReader
             If Dr.HasRows = True Then
                 ' The reader must be closed before ExecuteNonQuery can run on the same command and
@@ -251,8 +251,8 @@ Partial Public Class frmPatFile
                 If Not Dr.IsClosed Then Dr.Close()
                 ' The old view is dropped before the create so that PatDet always holds the
                 ' current SCond.
-                sql = "Drop view PatDet"
-                cmd.CommandText = sql
+                Sql = "Drop view PatDet"
+                cmd.CommandText = Sql
                 cmd.ExecuteNonQuery()
                 SelectQ1 = "create view PatDet as " & SelectQ & SCond
                 cmd.CommandText = SelectQ1
@@ -271,8 +271,8 @@ Partial Public Class frmPatFile
         ' RelID-filtered report family.
         NoName = 0
         IDList = New ArrayList()
-        sql = SelectQ & SCond
-        cmd.CommandText = sql
+        Sql = SelectQ & SCond
+        cmd.CommandText = Sql
         Dr = cmd.ExecuteReader
         If Dr.HasRows = True Then
             While Dr.Read()
@@ -282,24 +282,24 @@ Partial Public Class frmPatFile
             Dr.Close()
             ' Every RelID from 0 to 4 is cleared, not just NameS. PatientRelation then holds only
             ' this search's rows, one per matching patientId, tagged with NameS.
-            sql = "Delete * from PatientRelation where RelId = " & 0
-            cmd.CommandText = sql
+            Sql = "Delete * from PatientRelation where RelId = " & 0
+            cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
-            sql = "Delete * from PatientRelation where RelId = " & 1
-            cmd.CommandText = sql
+            Sql = "Delete * from PatientRelation where RelId = " & 1
+            cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
-            sql = "Delete * from PatientRelation where RelId = " & 2
-            cmd.CommandText = sql
+            Sql = "Delete * from PatientRelation where RelId = " & 2
+            cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
-            sql = "Delete * from PatientRelation where RelId = " & 3
-            cmd.CommandText = sql
+            Sql = "Delete * from PatientRelation where RelId = " & 3
+            cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
-            sql = "Delete * from PatientRelation where RelId = " & 4
-            cmd.CommandText = sql
+            Sql = "Delete * from PatientRelation where RelId = " & 4
+            cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
             For j = 0 To IDList.Count - 1
-                sql = "insert into PatientRelation(RelID,patientId) values (" & NameS & "," & IDList(j) & ")"
-                cmd.CommandText = sql
+                Sql = "insert into PatientRelation(RelID,patientId) values (" & NameS & "," & IDList(j) & ")"
+                cmd.CommandText = Sql
                 cmd.ExecuteNonQuery()
             Next
         Else
@@ -323,15 +323,15 @@ Partial Public Class frmPatFile
         End If
     End Sub
     Private Sub cmdPriPatient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPriPatient.Click
-        Dim StaffPhoto() As Byte
+        Dim PatientPhoto() As Byte
         ReportState()
         Gs_SelectionFormula = ""
         State()
         If Not Dr.IsClosed Then Dr.Close()
         ' The photo is found by registration number from txtFile, but the record formula below
         ' uses patientId. Both must refer to the same patient, or the sheet mixes two records.
-        sql = "select PATIENT_DETAILS.patient_image from PATIENT_DETAILS where patient_regno='" & EscapeSql(txtFile.Text) & "'"
-        cmd.CommandText = sql
+        Sql = "select PATIENT_DETAILS.patient_image from PATIENT_DETAILS where patient_regno='" & EscapeSql(txtFile.Text) & "'"
+        cmd.CommandText = Sql
         Dr = cmd.ExecuteReader
         Dim patientphotoo As String
         patientphotoo = ""
@@ -352,14 +352,14 @@ Partial Public Class frmPatFile
         Dim fs As New FileStream(patientphotoo, FileMode.Open, FileAccess.Read)
         Dim br As New BinaryReader(fs)
         ' CInt overflows for files larger than 2,147,483,647 bytes.
-        StaffPhoto = br.ReadBytes(CInt(fs.Length))
+        PatientPhoto = br.ReadBytes(CInt(fs.Length))
         Dim dt As New DataTable
         dt.TableName = "phototo"
         ' The one-row table "phototo", with byte-array column "pho", feeds the subreport
         ' crpttest.rpt.
         dt.Columns.Add("pho", System.Type.GetType("System.Byte[]"))
         Dim photoRow As DataRow = dt.NewRow()
-        photoRow(0) = StaffPhoto
+        photoRow(0) = PatientPhoto
         dt.Rows.Add(photoRow)
         br = Nothing
         fs.Close()

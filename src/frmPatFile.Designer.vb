@@ -103,7 +103,7 @@ Partial Class frmPatFile
         Me.gridResult = New System.Windows.Forms.DataGridView
         Me.Label29 = New System.Windows.Forms.Label
         Me.dtpEntry = New System.Windows.Forms.DateTimePicker
-        Me.cmdClose = New System.Windows.Forms.Button
+        Me.cmdEmail = New System.Windows.Forms.Button
         Me.cmdDelete = New System.Windows.Forms.Button
         Me.cmdEdit = New System.Windows.Forms.Button
         Me.cmdClear = New System.Windows.Forms.Button
@@ -1124,18 +1124,18 @@ Partial Class frmPatFile
         Me.dtpEntry.TabIndex = 45
         Me.dtpEntry.Visible = False
         '
-        'cmdClose
+        'cmdEmail
         '
-        Me.cmdClose.BackColor = System.Drawing.Color.White
-        Me.cmdClose.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmdClose.ForeColor = System.Drawing.Color.Navy
-        Me.cmdClose.Location = New System.Drawing.Point(556, 351)
-        Me.cmdClose.Margin = New System.Windows.Forms.Padding(2, 4, 2, 4)
-        Me.cmdClose.Name = "cmdClose"
-        Me.cmdClose.Size = New System.Drawing.Size(86, 28)
-        Me.cmdClose.TabIndex = 36
-        Me.cmdClose.Text = "Email"
-        Me.cmdClose.UseVisualStyleBackColor = False
+        Me.cmdEmail.BackColor = System.Drawing.Color.White
+        Me.cmdEmail.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdEmail.ForeColor = System.Drawing.Color.Navy
+        Me.cmdEmail.Location = New System.Drawing.Point(556, 351)
+        Me.cmdEmail.Margin = New System.Windows.Forms.Padding(2, 4, 2, 4)
+        Me.cmdEmail.Name = "cmdEmail"
+        Me.cmdEmail.Size = New System.Drawing.Size(86, 28)
+        Me.cmdEmail.TabIndex = 36
+        Me.cmdEmail.Text = "Email"
+        Me.cmdEmail.UseVisualStyleBackColor = False
         '
         'cmdDelete
         '
@@ -1649,7 +1649,7 @@ Partial Class frmPatFile
         Me.Controls.Add(Me.gridPatient)
         Me.Controls.Add(Me.GrpSearch)
         Me.Controls.Add(Me.cmdDelete)
-        Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.cmdEmail)
         Me.Controls.Add(Me.cmdEdit)
         Me.Controls.Add(Me.cmdClear)
         Me.Controls.Add(Me.cmdSave)

@@ -40,7 +40,7 @@ Partial Public Class frmPatFile
         cmdClear.BackColor = cmd_clear
         cmdSave.BackColor = cmd_save
         cmdEdit.BackColor = cmd_edit
-        cmdClose.BackColor = Color.White
+        cmdEmail.BackColor = Color.White
         cmdSearch.BackColor = cmd_search
         cmdPriList.BackColor = cmd_print
         cmdPriPatient.BackColor = cmd_print

@@ -505,7 +505,7 @@ Public Class PatFileTests
         Ui.Run(Sub()
                    Fresh()
                    Dim f = Open()
-                   f.cmdClose.PerformClick()
+                   f.cmdEmail.PerformClick()
                    Assert.Contains("This Patient has no Email", Boxes)
                    f.Close()
                End Sub)
