@@ -91,8 +91,7 @@ Partial Public Class frmPatMedical
             ' Cleared first because the loop below only appends.
             txttreate.Text = ""
 
-            ' CInt throws if the selected item's code is not numeric.
-            patientID = CInt(GetItemData(cmbPatient, -1))
+            patientID = GetItemData(cmbPatient, -1)
             Sql = "SELECT Max(Invoices.inv_id) AS MaxOfinv_id, inv_treatments.inv_treatid, Treatments.treat_name, Invoices.inv_patientid, inv_treatments.inv_qty FROM (inv_treatments INNER JOIN Invoices ON inv_treatments.inv_id = Invoices.inv_id) INNER JOIN Treatments ON inv_treatments.inv_treatid = Treatments.treatId "
             ' Only invoices dated today count; the date goes as a parameter, whatever the culture.
             Sql = Sql & " where Invoices.inv_patientid = " & patientID & " and invoices.inv_date=?"

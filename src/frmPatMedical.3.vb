@@ -109,8 +109,8 @@ Partial Public Class frmPatMedical
         ds.Tables.Clear()
         ' Returns one row per patient and doctor pair, with that pair's latest visit date and its
         ' visit count.
-        sql = "SELECT RX.rx_patient, Max(RX.rx_visited_date) AS Max_date, Count(RX.rx_patient) AS Count_visit, RX.rx_doctor FROM(RX)GROUP BY RX.rx_patient, RX.rx_doctor"
-        cmd.CommandText = sql
+        Sql = "SELECT RX.rx_patient, Max(RX.rx_visited_date) AS Max_date, Count(RX.rx_patient) AS Count_visit, RX.rx_doctor FROM(RX)GROUP BY RX.rx_patient, RX.rx_doctor"
+        cmd.CommandText = Sql
         Dr = cmd.ExecuteReader
         While Dr.Read
         End While

@@ -13,7 +13,7 @@ Partial Public Class frmPatMedical
 
 
         cmdEdit.Enabled = True
-        Dim codeType, tempChk, chk As Integer
+        Dim weightChk, tempChk, heightChk As Integer
 
         Try
             With gridPatMed
@@ -55,18 +55,18 @@ Partial Public Class frmPatMedical
 
                 txtDignosis.Text = .Rows(rowIndex).Cells(18).Value.ToString()
                 txtPrescri.Text = .Rows(rowIndex).Cells(19).Value.ToString()
-                ' Cell 20 holds the value saved from codeType. 0 checks rbK and anything else
+                ' Cell 20 holds the value saved from weightChk. 0 checks rbK and anything else
                 ' checks rbP, the same mapping that save and edit write.
-                codeType = Val(.Rows(rowIndex).Cells(20).Value.ToString())
-                If codeType = 0 Then
+                weightChk = Val(.Rows(rowIndex).Cells(20).Value.ToString())
+                If weightChk = 0 Then
                     rbK.Checked = True
                 Else
                     rbP.Checked = True
                 End If
                 ' Cell 24 holds rx_hieghtchk. 0 checks RDcm and anything else RDft. Cell 17 is
                 ' skipped.
-                chk = Val(.Rows(rowIndex).Cells(24).Value.ToString())
-                If chk = 0 Then
+                heightChk = Val(.Rows(rowIndex).Cells(24).Value.ToString())
+                If heightChk = 0 Then
                     RDcm.Checked = True
                 Else
                     RDft.Checked = True
@@ -115,8 +115,7 @@ Partial Public Class frmPatMedical
         If rxId = 0 Then
         Else
 
-            Dim Msg = MsgBox(msgDeleteCo, MsgBoxStyle.YesNo, msgTitle)
-            If Msg = MsgBoxResult.Yes Then
+            If MsgBox(msgDeleteCo, MsgBoxStyle.YesNo, msgTitle) = MsgBoxResult.Yes Then
                 State()
 
                 Sql = "delete * from rx where rxId=" & rxId
@@ -132,9 +131,7 @@ Partial Public Class frmPatMedical
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
-        Dim check As Boolean = True
-        check = TextValidation(Me)
-        If Not (check) Then Exit Sub
+        If Not TextValidation(Me) Then Exit Sub
         ' The registration prompt comes after TextValidation, so input errors are reported before
         ' the edition check.
         If Not MoSch.Access_PatMedical Then
@@ -170,7 +167,6 @@ Partial Public Class frmPatMedical
         Dim weight, height, pulse, respiration, systolic As Double
         Dim diastolic, temperator As Double
         Dim tempChk, weightChk, heightChk As String
-        Dim codeType As String
         ' An empty box is stored as 0. Val reads the point that IsNumber keeps as the decimal mark,
         ' whatever the machine's culture.
         If Trim(txtWeight.Text) = "" Then
@@ -209,9 +205,9 @@ Partial Public Class frmPatMedical
         End If
 
         If rbC.Checked = True Then tempChk = 0 Else tempChk = 1
-        ' codeType is stored in rx_weightch, and the row grid reads it back from cell 20. rbK
+        ' weightChk is stored in rx_weightch, and the row grid reads it back from cell 20. rbK
         ' gives 0 and rbP gives 1.
-        If rbK.Checked = True Then codeType = 0 Else codeType = 1
+        If rbK.Checked = True Then weightChk = 0 Else weightChk = 1
         If RDcm.Checked = True Then heightChk = 0 Else heightChk = 1
 
         State()
@@ -226,8 +222,8 @@ Partial Public Class frmPatMedical
         cmd.Parameters.AddWithValue("@treate", txttreate.Text)
         ' OLE DB ignores parameter names and binds each ? by position, so the six parameters above
         ' must stay in the order of the ?s here: complaints, tests, results, diagnosis, pres, then
-        ' treate after codeType.
-        cmd.CommandText = "insert into rx(rx_patient,rx_doctor,rx_visited_date,rx_weight,rx_height,rx_pulse,rx_respiration,rx_systolic,rx_diastolic,rx_temperator,rx_tempchk,rx_complaints,rx_tests,rx_results,rx_diagnosistxt,rx_pres,rx_weightch,Treate,rx_hieghtchk)values('" & GetItemData(cmbPatient) & "','" & GetItemData(cmbDoctor) & "','" & Format(dtpDate.Value, LocalFormat) & "'," & Str(weight) & "," & Str(height) & "," & Str(pulse) & "," & Str(respiration) & "," & Str(systolic) & "," & Str(diastolic) & "," & Str(temperator) & "," & tempChk & ",?,?,?,?,?," & codeType & ",?," & heightChk & ")"
+        ' treate after weightChk.
+        cmd.CommandText = "insert into rx(rx_patient,rx_doctor,rx_visited_date,rx_weight,rx_height,rx_pulse,rx_respiration,rx_systolic,rx_diastolic,rx_temperator,rx_tempchk,rx_complaints,rx_tests,rx_results,rx_diagnosistxt,rx_pres,rx_weightch,Treate,rx_hieghtchk)values('" & GetItemData(cmbPatient) & "','" & GetItemData(cmbDoctor) & "','" & Format(dtpDate.Value, LocalFormat) & "'," & Str(weight) & "," & Str(height) & "," & Str(pulse) & "," & Str(respiration) & "," & Str(systolic) & "," & Str(diastolic) & "," & Str(temperator) & "," & tempChk & ",?,?,?,?,?," & weightChk & ",?," & heightChk & ")"
         cmd.ExecuteNonQuery()
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("@blood", txtblood.Text)
@@ -287,9 +283,9 @@ Partial Public Class frmPatMedical
 
     Private Sub gridViewDiagnosis_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridViewDiagnosis.CellClick
         Try
-            Dim gade As String
+            Dim prevDiagnosis As String
 
-            gade = txtDignosis.Text
+            prevDiagnosis = txtDignosis.Text
 
             With gridViewDiagnosis
 
@@ -301,7 +297,7 @@ Partial Public Class frmPatMedical
                 Dim descrip As String = .Rows(rowIndex).Cells(2).Value.ToString()
                 ' Each pick is appended on its own line after the existing text, with code and
                 ' description joined directly, as in "250.0" & "Diabetes" giving "250.0Diabetes".
-                txtDignosis.Text = gade & code & descrip & vbNewLine
+                txtDignosis.Text = prevDiagnosis & code & descrip & vbNewLine
                 gridViewDiagnosis.Visible = False
 
             End With
@@ -337,9 +333,7 @@ Partial Public Class frmPatMedical
     End Sub
 
     Private Sub cmdEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
-        Dim check As Boolean = True
-        check = TextValidation(Me)
-        If Not (check) Then Exit Sub
+        If Not TextValidation(Me) Then Exit Sub
 
 
         If Not MoSch.Access_PatMedical Then
@@ -362,7 +356,6 @@ Partial Public Class frmPatMedical
         End If
 
         Dim tempChk, weightChk, heightChk As String
-        Dim codeType As String
 
         If (searchtxt = "") Then
             If Not gridViewVis.Visible Then
@@ -401,7 +394,7 @@ Partial Public Class frmPatMedical
             Err.Clear()
 
             If rbC.Checked = True Then tempChk = 0 Else tempChk = 1
-            If rbK.Checked = True Then codeType = 0 Else codeType = 1
+            If rbK.Checked = True Then weightChk = 0 Else weightChk = 1
             If RDcm.Checked = True Then heightChk = 0 Else heightChk = 1
 
             State()
@@ -423,7 +416,7 @@ Partial Public Class frmPatMedical
             ' The thirteen parameters bind by position: the seven vital signs, then complaints,
             ' tests, results, diagnosis and pres, then treate. Adding or moving a ? means moving
             ' its AddWithValue call to match.
-            Sql = "update rx set rx_patient='" & GetItemData(cmbPatient) & "',rx_doctor='" & GetItemData(cmbDoctor) & "',rx_visited_date='" & Format(dtpDate.Value, LocalFormat) & "',rx_weight=?,rx_height=?,rx_pulse=?,rx_respiration=?,rx_systolic=?,rx_diastolic=?,rx_temperator=?,rx_tempchk=" & tempChk & ",rx_complaints=?,rx_tests=?,rx_results=?,rx_diagnosistxt=?,rx_pres=?,rx_weightch=" & codeType & ",Treate=?,rx_hieghtchk=" & heightChk & " where rxId=" & rxId
+            Sql = "update rx set rx_patient='" & GetItemData(cmbPatient) & "',rx_doctor='" & GetItemData(cmbDoctor) & "',rx_visited_date='" & Format(dtpDate.Value, LocalFormat) & "',rx_weight=?,rx_height=?,rx_pulse=?,rx_respiration=?,rx_systolic=?,rx_diastolic=?,rx_temperator=?,rx_tempchk=" & tempChk & ",rx_complaints=?,rx_tests=?,rx_results=?,rx_diagnosistxt=?,rx_pres=?,rx_weightch=" & weightChk & ",Treate=?,rx_hieghtchk=" & heightChk & " where rxId=" & rxId
             cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
@@ -456,10 +449,10 @@ Partial Public Class frmPatMedical
     Private Sub cmbSePat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSePat.SelectedIndexChanged
         SearchOpt = True
         If SearchOpt Then
-            ' The first change event only sets firstaLoadPat and is not counted as a search
+            ' The first change event only sets firstLoadPat and is not counted as a search
             ' choice.
-            If Not firstaLoadPat Then
-                firstaLoadPat = True
+            If Not firstLoadPat Then
+                firstLoadPat = True
                 Exit Sub
             End If
             ' A patient filter applies only when txtsearchname has text.
@@ -474,8 +467,8 @@ Partial Public Class frmPatMedical
     Private Sub cmbSeDoctor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSeDoctor.SelectedIndexChanged
         SearchOpt = True
         If SearchOpt Then
-            If Not firstaLoadDoc Then
-                firstaLoadDoc = True
+            If Not firstLoadDoc Then
+                firstLoadDoc = True
                 Exit Sub
             End If
             ' Index -1 means nothing is selected and 0 is the blank entry. Neither one sets a

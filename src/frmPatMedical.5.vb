@@ -19,8 +19,8 @@ Partial Public Class frmPatMedical
         ' Any exception ends the copy where it occurs. Controls after the failing cell keep the
         ' previous visit's values.
         Try
-            Dim wtype As Integer
-            Dim wpres As Integer
+            Dim tempChk As Integer
+            Dim weightChk As Integer
             Dim i As Short
             With gridViewVis
                 i = .CurrentCell.RowIndex
@@ -41,9 +41,9 @@ Partial Public Class frmPatMedical
                 txtBPDias.Text = Convert.ToString(.Rows(i).Cells(11).Value, Globalization.CultureInfo.InvariantCulture)
                 txtTemp.Text = Convert.ToString(.Rows(i).Cells(12).Value, Globalization.CultureInfo.InvariantCulture)
                 ' Val reads an empty (null) cell as 0. Any non-zero value checks rbF, not only 1.
-                wtype = Val(.Rows(i).Cells(13).Value.ToString())
+                tempChk = Val(.Rows(i).Cells(13).Value.ToString())
 
-                If wtype = 0 Then
+                If tempChk = 0 Then
                     rbC.Checked = True
                 Else : rbF.Checked = True
 
@@ -55,16 +55,16 @@ Partial Public Class frmPatMedical
                 txtDignosis.Text = .Rows(i).Cells(18).Value.ToString()
                 txtPrescri.Text = .Rows(i).Cells(19).Value.ToString()
                 txttreate.Text = .Rows(i).Cells(21).Value.ToString()
-                wpres = Val(.Rows(i).Cells(20).Value.ToString())
+                weightChk = Val(.Rows(i).Cells(20).Value.ToString())
 
-                If wpres = 0 Then
+                If weightChk = 0 Then
                     rbK.Checked = True
 
                 Else : rbP.Checked = True
                 End If
-                Dim wtem As Integer
-                wtem = Val(.Rows(i).Cells(22).Value.ToString())
-                If wtem = 0 Then
+                Dim heightChk As Integer
+                heightChk = Val(.Rows(i).Cells(22).Value.ToString())
+                If heightChk = 0 Then
                     RDcm.Checked = True
                 Else : RDft.Checked = True
 
@@ -86,7 +86,7 @@ Partial Public Class frmPatMedical
         Call ReportState()
 
         If count = 1 Then
-            Gd_Report = ReportsType.Prescription
+            Gd_Report = ReportsType.prescription
             frmReport.Show()
             count = 0
 
@@ -408,10 +408,7 @@ Partial Public Class frmPatMedical
     ''' the ICD9 row is inserted with valid = 'Y'.
     ''' </summary>
     Private Sub PicSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicSave.Click
-        Dim W As Boolean
-        W = True
-        W = TextValidation(Me)
-        If W = False Then
+        If Not TextValidation(Me) Then
             Exit Sub
         End If
 
@@ -561,10 +558,7 @@ Partial Public Class frmPatMedical
     ''' gridViewDia.
     ''' </summary>
     Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim W As Boolean
-        W = True
-        W = TextValidation(Me)
-        If W = False Then
+        If Not TextValidation(Me) Then
             Exit Sub
         End If
 

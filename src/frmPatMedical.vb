@@ -62,8 +62,8 @@ Partial Public Class frmPatMedical
     Private SelectQ1 As String
     Private Cond As String
     Private SearchOpt As Boolean
-    Private firstaLoadDoc As Boolean
-    Private firstaLoadPat As Boolean
+    Private firstLoadDoc As Boolean
+    Private firstLoadPat As Boolean
     Private SelectDoc As Boolean
     Private SelectPat As Boolean
     Private count As Integer
