@@ -31,7 +31,7 @@ Public Class frmfollowupcall
     ' Clearing the tables first means Fill rebuilds the table instead of appending rows to the
     ' last result.
     ds.Tables.Clear()
-    Dim docstr, timestr As String
+    Dim docstr As String
     docstr = ""
     If cmbpatient.SelectedIndex <> 0 Then
       docstr &= " and followup_call.follow_patientid = " & GetItemData(cmbpatient, -1)
@@ -44,8 +44,6 @@ Public Class frmfollowupcall
       End If
     End If
 
-    timestr = Dtdate.Value.ToShortDateString
-    timestr &= " 00:00:00"
     Sql = "SELECT followup_call.follow_id, PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname AS name, EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS provider, followup_call.follow_date, followup_call.follow_time, PATIENT_DETAILS.patient_mobile, PATIENT_DETAILS.patient_phone,followup_call.follow_Notes FROM (followup_call INNER JOIN PATIENT_DETAILS ON followup_call.follow_patientid = PATIENT_DETAILS.patientId) INNER JOIN EMPLOYEES ON followup_call.follow_doctorid = EMPLOYEES.empId "
     cmd.CommandText = Sql & " where EMPLOYEES.empId in (" & All_Doctors & ") and PATIENT_DETAILS.patient_doctor in (" & All_Doctors & ") and follow_date=#" & Format(Dtdate.Value, LocalFormat) & "# " & docstr
     ad.SelectCommand = cmd
@@ -101,17 +99,15 @@ Public Class frmfollowupcall
     dttime.Format = DateTimePickerFormat.Time
   End Sub
   Private Sub cmbpatient_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbpatient.SelectedIndexChanged
-    ptid = CInt(GetItemData(cmbpatient, -1))
+    ptid = GetItemData(cmbpatient, -1)
     gridfollowups()
   End Sub
   Private Sub cmbdoctor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdoctor.SelectedIndexChanged
-    docid = CInt(GetItemData(cmbdoctor, -1))
+    docid = GetItemData(cmbdoctor, -1)
     gridfollowups()
   End Sub
   Private Sub cmdsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsave.Click
-    Dim valid As Boolean = True
-    valid = TextValidation(Me)
-    If valid = False Then
+    If Not TextValidation(Me) Then
       Return
     End If
     ' A limited edition saves nothing, whatever answer is given to the upgrade prompt.
@@ -154,9 +150,7 @@ Public Class frmfollowupcall
     ClearFrm()
   End Sub
   Private Sub cmdedit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdedit.Click
-    Dim valid As Boolean = True
-    valid = TextValidation(Me)
-    If valid = False Then
+    If Not TextValidation(Me) Then
       Return
     End If
     If Access_Follow = False Then
@@ -243,7 +237,7 @@ Public Class frmfollowupcall
     ClearFrm()
   End Sub
 
-  Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdprint.Click
+  Private Sub cmdprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdprint.Click
     ReportState()
     Gs_SelectionFormula = ""
     Try
