@@ -421,12 +421,12 @@ Partial Public Class frmPatFile
             ' 191, and clear the last name.
             If cmbSePatient.SelectedIndex = 0 Then
                 PatLastName.Visible = True
-                txtSePatient.Width = "95"
+                txtSePatient.Width = 95
                 PatLastName.Visible = True
             Else
                 clickS = False
                 PatLastName.Visible = False
-                txtSePatient.Width = "191"
+                txtSePatient.Width = 191
                 PatLastName.Text = ""
             End If
             cmdPriList.Enabled = True
@@ -434,12 +434,12 @@ Partial Public Class frmPatFile
         Else
             If cmbSePatient.SelectedIndex = 0 Then
                 PatLastName.Visible = True
-                txtSePatient.Width = "95"
+                txtSePatient.Width = 95
                 txtSePatient.Enabled = True
             Else
                 clickS = False
                 PatLastName.Visible = False
-                txtSePatient.Width = "191"
+                txtSePatient.Width = 191
                 PatLastName.Text = ""
             End If
             cmdPriList.Enabled = True

@@ -130,7 +130,7 @@ Partial Public Class frmPatFile
         ApplyFormat(Dtfrom)
         ApplyFormat(Dtto)
 
-        ' Status Recall and Patent Notes
+        ' The quick search starts at 10 records, by last name
         cmbrec.SelectedIndex = 1
         cmbpn.SelectedIndex = 1
 
