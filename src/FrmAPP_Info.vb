@@ -332,7 +332,7 @@ out:
         If Dr.IsClosed = False Then Dr.Close()
         Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & Format(DtPicker.Value, LocalFormat) & "#"
         cmd.CommandText = Strsql
-        Dim ToArray, ActualTime As Date
+        Dim ToTime, ActualTime As Date
 
         Dr = cmd.ExecuteReader
         ' allArray holds a from/to pair per appointment, so it needs twice the count. A count of 0
@@ -366,17 +366,17 @@ out:
             Doctor_Cut_Total *= -1
         End If
         ActualTime = StartWorkTime
-        ToArray = CloseWorkTime
+        ToTime = CloseWorkTime
         Dim j As Short
 
         ' The Double bound is converted to Short with banker's rounding. For example, 470 / 20 =
         ' 23.5, and 23.5 - 1 = 22.5 rounds to 22, giving 23 slots.
         For j = 0 To Doctor_Cut_Total - 1
 
-            ToArray = ActualTime.AddMinutes(min_per_apps)
+            ToTime = ActualTime.AddMinutes(min_per_apps)
             Dim tempFrom As String = Format(ActualTime, "HH:mm")
-            Dim tempTo As String = Format(ToArray, "HH:mm")
-            ActualTime = ToArray
+            Dim tempTo As String = Format(ToTime, "HH:mm")
+            ActualTime = ToTime
             ' Both CrtTime and the break bounds come from HH:mm strings, so only the time of day
             ' is compared.
             Dim CrtTime As Date = CDate(tempFrom)
